@@ -1,0 +1,159 @@
+Imports System.Threading
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' InitializeComponent creates the controls declared below, so no control may be used before
+    ''' this call.
+    ''' </summary>
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        ' Try/Finally ensures the base form is always disposed, even if disposing the component
+        ' list throws.
+        Try
+            ' The components container can be Nothing when no components were added to it. When
+            ' disposing is False the call comes from the finalizer, so managed objects must not be
+            ' touched.
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    ''' <summary>
+    ''' WithEvents lets Handles clauses elsewhere in this partial class attach to these controls.
+    ''' Assigning a new object to one of these fields moves its handlers to that object.
+    ''' </summary>
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents chk_FilterImpulseLinear As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents txt_LAeqInterval As MyTextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents txt_PercentileInterval As MyTextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents GroupBox_Reports As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox_TimeGraph As System.Windows.Forms.GroupBox
+    Friend WithEvents pbox_TimeGraph As System.Windows.Forms.PictureBox
+    ''' <summary>
+    ''' A Windows.Forms.Timer raises Tick on the UI thread, so its handler can update controls
+    ''' directly but blocks the UI while it runs.
+    ''' </summary>
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents btn_OpenFile As System.Windows.Forms.Button
+    Friend WithEvents btn_OpenFolder As System.Windows.Forms.Button
+    Friend WithEvents lbl_ResponseSpeed As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents txt_SpecMaxDb As MyTextBox
+    Friend WithEvents txt_SpecMinDb As MyTextBox
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents txt_FilterSlowDec As MyTextBox
+    Friend WithEvents txt_FilterSlowInc As MyTextBox
+    Friend WithEvents chk_FilterSlowLinear As System.Windows.Forms.CheckBox
+    Friend WithEvents txt_FilterFastDec As MyTextBox
+    Friend WithEvents txt_FilterFastInc As MyTextBox
+    Friend WithEvents chk_FilterFastLinear As System.Windows.Forms.CheckBox
+    Friend WithEvents txt_FilterImpulseDec As MyTextBox
+    Friend WithEvents txt_FilterImpulseInc As MyTextBox
+    Friend WithEvents btn_SaveConfig As System.Windows.Forms.Button
+    Friend WithEvents btn_LoadConfig As System.Windows.Forms.Button
+    Friend WithEvents pbox_FrequencyGraph As System.Windows.Forms.PictureBox
+    Friend WithEvents chk_ShowFrequencyGraph As System.Windows.Forms.CheckBox
+    Friend WithEvents ProgressBar1 As System.Windows.Forms.ProgressBar
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents txt_ReportsInterval As MyTextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents btn_IsoType As System.Windows.Forms.Button
+    Friend WithEvents chk_AutoMax As System.Windows.Forms.CheckBox
+    Friend WithEvents TextBox_Reports As System.Windows.Forms.TextBox
+    Friend WithEvents txt_TC_MinTimeFor As MyTextBox
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents txt_TC_MaxTimeWithout As MyTextBox
+    Friend WithEvents chk_ScanPeriod As System.Windows.Forms.CheckBox
+    Friend WithEvents txt_SubtractOutliersCoeff As MyTextBox
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents txt_PeriodsCount As MyTextBox
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents txt_FtpFolder As System.Windows.Forms.TextBox
+    Friend WithEvents txt_FtpUserName As System.Windows.Forms.TextBox
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents txt_FtpPassword As System.Windows.Forms.TextBox
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents chk_SendToFtp As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents txt_SendMail_Password As System.Windows.Forms.TextBox
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents txt_SendMail_Destinations As System.Windows.Forms.TextBox
+    Friend WithEvents txt_SendMail_Sender As System.Windows.Forms.TextBox
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents txt_SendMail_SMTP As System.Windows.Forms.TextBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents txt_SendMails_MaxLAeq As MyTextBox
+    Friend WithEvents chk_SendMail_Encripted As System.Windows.Forms.CheckBox
+    Friend WithEvents lbl_FileSelected As System.Windows.Forms.Label
+    Friend WithEvents txt_NightStart As System.Windows.Forms.TextBox
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents txt_DayStart As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents txt_SelMaxSeconds As MyTextBox
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Chk_AverageSpectrum As System.Windows.Forms.CheckBox
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Txt_Percentiles_levels As System.Windows.Forms.TextBox
+    Friend WithEvents Chk_Debug As System.Windows.Forms.CheckBox
+    Friend WithEvents Lbl_OctaveFraction As System.Windows.Forms.Label
+    Friend WithEvents chk_RoundDisplayFreq As System.Windows.Forms.CheckBox
+    Friend WithEvents Lbl_LCPeak As System.Windows.Forms.Label
+    Friend WithEvents Lbl_LCPeakMax As System.Windows.Forms.Label
+    Friend WithEvents Chk_Immediate As System.Windows.Forms.CheckBox
+
+    ''' <summary>
+    ''' This starts as an empty string rather than Nothing, so string operations on it need no
+    ''' Nothing check.
+    ''' </summary>
+    Friend FilePathAndName As String = ""
+
+    ''' <summary>
+    ''' This is False until set, so no drag is assumed in progress at startup.
+    ''' </summary>
+    Private LeftButtonPressed As Boolean
+    ''' <summary>
+    ''' A single As clause gives all four names the Integer type, and each starts at 0.
+    ''' </summary>
+    Private oldx, oldy, startx, starty As Integer
+
+    ''' <summary>
+    ''' This is Nothing until assigned, so it must be created before its first use.
+    ''' </summary>
+    Private sw As Stopwatch
+    Private UpdateGraphPaper As Boolean
+
+    ''' <summary>
+    ''' VB array bounds are upper indices, so this holds seven elements, indices 0 to 6.
+    ''' </summary>
+    Private PanelHeight(6) As Integer
+    Private ttp1 As ToolTip
+
+End Class

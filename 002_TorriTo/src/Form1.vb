@@ -35,6 +35,17 @@ Partial Public Class Form1
     Dim PDB As New PasswordDialogBox
     Dim RequestedPassword As String = "#####################"
 
+    Private Sub Form1_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+        Me.Text = AppTitleAndVersion()
+        ' Designed heights, before Load_INI may give the panels the folded ones
+        For i As Integer = 1 To 6
+            PanelHeight(i) = Controls.Find("GroupBox" & i, True)(0).Height
+        Next
+        Load_INI()
+        EventsAreEnabled = True
+        Me.Opacity = 1
+    End Sub
+
 
 #End Region
 

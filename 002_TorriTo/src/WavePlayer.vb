@@ -1,0 +1,5 @@
+' ==============================================================================
+'   WavePlayer - the calibrator's sound output; Form1 only creates one
+' ==============================================================================
+Friend Class WavePlayer
+End Class

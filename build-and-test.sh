@@ -1,0 +1,13 @@
+#!/usr/bin/env bash
+# Builds every part and runs all tests under Mono and Xvfb; its last line is "N passed, N failed".
+set -u
+cd "$(dirname "$0")"
+dotnet build MeterTests/MeterTests.vbproj -nologo -v q || exit 1
+out=$(mktemp)
+(cd MeterTests/bin/Debug/net48 && MONO_IOMAP=all xvfb-run -a mono xunit.console.exe MeterTests.dll -parallel none) 2>&1 | tee "$out"
+summary=$(grep -o 'Total: [0-9]*, Errors: [0-9]*, Failed: [0-9]*, Skipped: [0-9]*' "$out" | tail -n 1)
+rm -f "$out"
+[ -n "$summary" ] || { echo "0 passed, 1 failed"; exit 1; }
+read -r total errors failed skipped <<<"$(echo "$summary" | tr -dc '0-9 ' | xargs)"
+echo "$((total - errors - failed - skipped)) passed, $((errors + failed)) failed"
+[ $((errors + failed)) -eq 0 ]

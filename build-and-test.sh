@@ -2,9 +2,10 @@
 # Builds every part and runs all tests under Mono and Xvfb; its last line is "N passed, N failed".
 set -u
 cd "$(dirname "$0")"
+gcc -shared -fPIC -o stubs/libwinmm.so stubs/winmm.c || exit 1
 dotnet build MeterTests/MeterTests.vbproj -nologo -v q || exit 1
 out=$(mktemp)
-(cd MeterTests/bin/Debug/net48 && MONO_IOMAP=all xvfb-run -a mono xunit.console.exe MeterTests.dll -parallel none) 2>&1 | tee "$out"
+(cd MeterTests/bin/Debug/net48 && LD_LIBRARY_PATH="$PWD/../../../../stubs" MONO_IOMAP=all xvfb-run -a mono xunit.console.exe MeterTests.dll -parallel none) 2>&1 | tee "$out"
 summary=$(grep -o 'Total: [0-9]*, Errors: [0-9]*, Failed: [0-9]*, Skipped: [0-9]*' "$out" | tail -n 1)
 rm -f "$out"
 [ -n "$summary" ] || { echo "0 passed, 1 failed"; exit 1; }

@@ -1,8 +1,35 @@
+Imports System.Reflection
 Imports TorriTo
 
 Public Class TorriToTests
+    Implements IDisposable
 
     Private Shared ReadOnly IniFile As String = Path.Combine(Application.StartupPath, "TorriTo_INI.txt")
+
+    Public Sub New()
+        File.Delete(IniFile)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Global.TorriTo.My.MyProject.Forms.Form1 = Nothing
+        File.Delete(IniFile)
+    End Sub
+
+    ' The program's default Form1, shown, so its Load has run
+    Private Shared Function OpenForm1() As Form1
+        Dim f As Form1 = Global.TorriTo.My.MyProject.Forms.Form1
+        f.Show()
+        Return f
+    End Function
+
+    ' Raises a control's event the way Windows Forms does, e.g. Raise(box, "OnClick")
+    Private Shared Sub Raise(ByVal c As Control, ByVal onEvent As String)
+        c.GetType.GetMethod(onEvent, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {GetType(EventArgs)}, Nothing).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    Private Shared Function Field(ByVal o As Object, ByVal name As String) As Object
+        Return o.GetType.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(o)
+    End Function
 
     <Fact>
     Public Sub WindowOpensThroughTheProgramStartWithItsSettingsRead()
@@ -15,11 +42,105 @@ Public Class TorriToTests
                                 f.BeginInvoke(New MethodInvoker(AddressOf f.Close))
                             End Sub
         Global.TorriTo.My.MyProject.Application.Run(New String() {})
-        File.Delete(IniFile)
         Assert.StartsWith("TorriTo - V", title)
         Assert.Equal("Ostia", site)
         Assert.Equal(120, maxDb)
         Assert.Equal(1, opacity)
+    End Sub
+
+    <Fact>
+    Public Sub PanelsFoldToTheirCaptionAndUnfoldToTheirDesignedHeight()
+        Dim f As Form1 = OpenForm1()
+        Dim designed As Integer = f.GroupBox3.Height
+        Raise(f.GroupBox3, "OnClick")
+        Assert.True(f.GroupBox3.Height < 20)
+        Raise(f.GroupBox3, "OnClick")
+        Assert.Equal(designed, f.GroupBox3.Height)
+        Raise(f.GroupBox_Bands, "OnClick")
+        Assert.True(f.SplitContainer1.Panel2Collapsed)
+        Raise(f.GroupBox_Bands, "OnClick")
+        Assert.False(f.SplitContainer1.Panel2Collapsed Or f.SplitContainer1.Panel1Collapsed)
+    End Sub
+
+    <Fact>
+    Public Sub TheCalibratorUnfoldsOnlyAfterTheRightPassword()
+        Dim f As Form1 = OpenForm1()
+        Dim designed As Integer = f.GroupBox2.Height
+        Dim pdb As PasswordDialogBox = CType(Field(f, "PDB"), PasswordDialogBox)
+        Raise(f.GroupBox2, "OnClick")
+        Dim folded As Integer = f.GroupBox2.Height
+        Assert.True(folded < designed)
+        ' Cancelled
+        Raise(f.GroupBox2, "OnClick")
+        Assert.True(pdb.Visible)
+        pdb.Controls.OfType(Of Button).Single(Function(b) b.Text = "Cancel").PerformClick()
+        Assert.False(pdb.Visible)
+        Assert.Equal(folded, f.GroupBox2.Height)
+        ' Wrong
+        Raise(f.GroupBox2, "OnClick")
+        pdb.Controls.OfType(Of TextBox).Single.Text = "wrong"
+        pdb.Controls.OfType(Of Button).Single(Function(b) b.Text = "OK").PerformClick()
+        Raise(f.GroupBox2, "OnClick")
+        Assert.True(pdb.Visible)
+        Assert.Equal(folded, f.GroupBox2.Height)
+        pdb.Hide()
+        ' Right, set by the test itself
+        pdb.Password = CStr(Field(f, "RequestedPassword"))
+        Raise(f.GroupBox2, "OnClick")
+        Assert.False(pdb.Visible)
+        Assert.Equal(designed, f.GroupBox2.Height)
+    End Sub
+
+    <Fact>
+    Public Sub ListsAreFilledAndKeepTheirSelection()
+        Environment.SetEnvironmentVariable("WINMM_IN_DEVICES", "Mic A;Mic B")
+        Environment.SetEnvironmentVariable("WINMM_OUT_DEVICES", "Out A;Out B;Out C")
+        Dim f As Form1 = OpenForm1()
+        f.SelectedAudioIn = 1
+        Raise(f.cmb_AudioInDevices, "OnDropDown")
+        Assert.Equal({"Mic A", "Mic B"}, f.cmb_AudioInDevices.Items.Cast(Of String))
+        Assert.Equal("Mic B", f.cmb_AudioInDevices.Text)
+        f.cmb_AudioOutDevices.Items.Add("")
+        f.SelectedAudioOut = 2
+        Raise(f.cmb_AudioOutDevices, "OnDropDown")
+        Assert.Equal("Out C", f.cmb_AudioOutDevices.Text)
+        f.cmb_AudioOutDevices.SelectedIndex = 0
+        Assert.Equal(0, f.SelectedAudioOut)
+
+        Assert.Equal([Enum].GetNames(GetType(FHT.WindowTypes)), f.cmb_Spec_Window.Items.Cast(Of String))
+        f.cmb_Spec_Window.SelectedIndex = 2
+        Raise(f.cmb_Spec_Window, "OnDropDown")
+        Assert.Equal(2, f.cmb_Spec_Window.SelectedIndex)
+        f.cmb_Samples.Text = "32768"
+        Raise(f.cmb_Samples, "OnDropDown")
+        Assert.Equal("32768", f.cmb_Samples.Text)
+    End Sub
+
+    <Fact>
+    Public Sub SettingsSavedOnClosingAreRestoredAtTheNextStart()
+        Environment.SetEnvironmentVariable("WINMM_IN_DEVICES", "Mic A;Mic B")
+        Dim f As Form1 = OpenForm1()
+        f.txt_Site.Text = "Lido"
+        f.txt_Calibration.Text = "2.5"
+        f.chk_SpecLog.Checked = False
+        f.cmb_Spec_Window.Text = "Hamming"
+        f.cmb_Samples.Text = "16384"
+        Raise(f.cmb_AudioInDevices, "OnDropDown")
+        f.cmb_AudioInDevices.SelectedIndex = 1
+        f.SelectedAudioOut = 3
+        Raise(f.GroupBox6, "OnClick")
+        f.Close()
+        Global.TorriTo.My.MyProject.Forms.Form1 = Nothing
+
+        f = OpenForm1()
+        Assert.Equal("Lido", f.txt_Site.Text)
+        Assert.Equal(2.5, f.txt_Calibration.NumericValue)
+        Assert.False(f.chk_SpecLog.Checked)
+        Assert.Equal("Hamming", f.cmb_Spec_Window.Text)
+        Assert.Equal("16384", f.cmb_Samples.Text)
+        Assert.Equal(1, f.SelectedAudioIn)
+        Assert.Equal(3, f.SelectedAudioOut)
+        Assert.True(f.GroupBox6.Height < 20)
     End Sub
 
     <Fact>

@@ -41,9 +41,88 @@ Partial Public Class Form1
         For i As Integer = 1 To 6
             PanelHeight(i) = Controls.Find("GroupBox" & i, True)(0).Height
         Next
+        ' Spec_Window and Spec_Samples can be restored only into a filled list
+        cmb_Spec_Window_DropDown(Nothing, Nothing)
+        cmb_Samples_DropDown(Nothing, Nothing)
         Load_INI()
         EventsAreEnabled = True
         Me.Opacity = 1
+    End Sub
+
+    Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        Save_INI()
+    End Sub
+
+#End Region
+
+#Region "Panels"
+
+    Private Const FoldedPanelHeight As Integer = 18
+
+    ' A click on a panel folds it to its caption, or unfolds it to the height it had when the form
+    ' loaded. The calibrator unfolds only after the right password.
+    Private Sub GroupBoxes_Click(ByVal sender As Object, ByVal e As EventArgs) Handles GroupBox1.Click, GroupBox2.Click, GroupBox3.Click, GroupBox4.Click, GroupBox5.Click, GroupBox6.Click
+        Dim g As GroupBox = CType(sender, GroupBox)
+        If g.Height > FoldedPanelHeight Then
+            g.Height = FoldedPanelHeight
+        ElseIf g Is GroupBox2 AndAlso PDB.Password <> RequestedPassword Then
+            PDB.OpenDialog(Me)
+        Else
+            g.Height = PanelHeight(CInt(g.Name.Substring(8)))
+        End If
+    End Sub
+
+    ' A click on a split panel's box gives it the whole split container, a second click gives the
+    ' other one back
+    Private Sub GroupBoxSplit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles GroupBox_Bands.Click, GroupBox_Spectrum.Click
+        With SplitContainer1
+            If .Panel1Collapsed Or .Panel2Collapsed Then
+                .Panel1Collapsed = False
+                .Panel2Collapsed = False
+            ElseIf sender Is GroupBox_Bands Then
+                .Panel2Collapsed = True
+            Else
+                .Panel1Collapsed = True
+            End If
+        End With
+    End Sub
+
+#End Region
+
+#Region "Lists"
+
+    ' Fills a list keeping the given item selected; the selection events are held meanwhile
+    Private Sub FillList(ByVal cmb As ComboBox, ByVal items() As String, ByVal selected As Integer)
+        Dim enabled As Boolean = EventsAreEnabled
+        EventsAreEnabled = False
+        cmb.Items.Clear()
+        cmb.Items.AddRange(items)
+        If selected < cmb.Items.Count Then cmb.SelectedIndex = selected
+        EventsAreEnabled = enabled
+    End Sub
+
+    Private Sub cmb_AudioInDevices_DropDown(ByVal sender As Object, ByVal e As EventArgs) Handles cmb_AudioInDevices.DropDown
+        FillList(cmb_AudioInDevices, AudioInDevices(), SelectedAudioIn)
+    End Sub
+
+    Private Sub cmb_AudioOutDevices_DropDown(ByVal sender As Object, ByVal e As EventArgs) Handles cmb_AudioOutDevices.DropDown
+        FillList(cmb_AudioOutDevices, AudioOutDevices(), SelectedAudioOut)
+    End Sub
+
+    Private Sub cmb_AudioInDevices_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cmb_AudioInDevices.SelectedIndexChanged
+        If EventsAreEnabled Then SelectedAudioIn = cmb_AudioInDevices.SelectedIndex
+    End Sub
+
+    Private Sub cmb_AudioOutDevices_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cmb_AudioOutDevices.SelectedIndexChanged
+        If EventsAreEnabled Then SelectedAudioOut = cmb_AudioOutDevices.SelectedIndex
+    End Sub
+
+    Private Sub cmb_Spec_Window_DropDown(ByVal sender As Object, ByVal e As EventArgs) Handles cmb_Spec_Window.DropDown
+        FillList(cmb_Spec_Window, [Enum].GetNames(GetType(FHT.WindowTypes)), cmb_Spec_Window.SelectedIndex)
+    End Sub
+
+    Private Sub cmb_Samples_DropDown(ByVal sender As Object, ByVal e As EventArgs) Handles cmb_Samples.DropDown
+        FillList(cmb_Samples, New String() {"8192", "16384", "32768", "65536"}, cmb_Samples.SelectedIndex)
     End Sub
 
 

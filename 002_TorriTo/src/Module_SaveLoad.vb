@@ -229,7 +229,7 @@ Friend Module Module_SaveLoad
 					Case "SpecMaxDb" : Form1.txt_SpecMaxDb.Text = s
 					Case "SpecMinDb" : Form1.txt_SpecMinDb.Text = s
 					Case "SpecSpeed" : Form1.txt_SpecSpeed.Text = s
-					Case "SpecLogX" : Form1.chk_SpecLog.Checked = (s = "True")
+					Case "SpecLog" : Form1.chk_SpecLog.Checked = (s = "True")
 					Case "Spec_Window" : Form1.cmb_Spec_Window.Text = s
 					Case "Spec_Samples" : Form1.cmb_Samples.Text = s
 					Case "Site" : Form1.txt_Site.Text = s

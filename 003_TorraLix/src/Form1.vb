@@ -156,4 +156,98 @@ Partial Public Class Form1
     Private PanelHeight(6) As Integer
     Private ttp1 As ToolTip
 
+#Region "Form1"
+
+    Private Sub Form1_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+        MeterInitialize()
+        GraphPaper1.PB_TimeGraph = pbox_TimeGraph
+        GraphPaper1.PB_FrequencyGraph = pbox_FrequencyGraph
+        GraphPaper1.InitFrequencyBars()
+        For i As Integer = 1 To 6
+            PanelHeight(i) = Controls.Find("GroupBox" & i, True)(0).Height
+        Next
+        GraphPaper1.ClearGraphs()
+    End Sub
+
+    ' Called after each printed report
+    Friend Sub UpdateUserInterface()
+        Dim BandsOctave As Double = (NumBands - 1) / (Math.Log(MaxFreq / MinFreq) / Math.Log(2))
+        Lbl_OctaveFraction.Text = NumBands.ToString & " bands " & MinFreq.ToString(GCI) & "-" & MaxFreq.ToString(GCI) & " Hz, " & BandsOctave.ToString("0.#", GCI) & " bands an octave"
+        TextBox_Reports.SelectionStart = 0
+        TextBox_Reports.ScrollToCaret()
+        GraphPaper1.UpdateTimeGraph()
+    End Sub
+
+    ' The report box is saved in ReportsPath, named by the report's date, its type and the site
+    Friend Sub SaveReportText(ByVal ReportType As ReportTypes)
+        Dim FileName As String = ReportsPath & "\" & RowDateTime.ToString("yyyy-MM-dd_HH-mm") & "_" & ReportType.ToString & "_" & TestSite & ".txt"
+        IO.File.WriteAllText(FileName, TextBox_Reports.Text)
+    End Sub
+
+    ' A closed LAeq interval above the alert level is mailed to the destinations
+    Friend Sub TestSendMail(ByVal LAeq As Double, ByVal Site As String)
+        If LAeq <= txt_SendMails_MaxLAeq.NumericValue Or txt_SendMail_Destinations.Text.Trim = "" Then Exit Sub
+        Dim Body As String = "Site: " & Site & vbCrLf & _
+                             "Time: " & RowDateTime.ToString("yyyy/MM/dd HH:mm:ss") & vbCrLf & _
+                             "LAeq = " & LAeq.ToString("0.0", GCI) & " dB(A), alert level " & txt_SendMails_MaxLAeq.NumericValue.ToString("0.0", GCI)
+        SendMail(txt_SendMail_Destinations.Text, "", "", txt_SendMail_Sender.Text, Site, "", _
+                 "LAeq alert - " & Site, Nothing, Body, False, True, _
+                 txt_SendMail_SMTP.Text, txt_SendMail_Sender.Text, txt_SendMail_Password.Text, "25", "587", chk_SendMail_Encripted.Checked, False)
+    End Sub
+
+#End Region
+
+#Region "Open file"
+
+    Private Sub btn_OpenFile_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn_OpenFile.Click
+        Using ofd As New OpenFileDialog With {.InitialDirectory = DataFilePath, .Filter = "Band levels (*.txt)|*.txt|All files (*.*)|*.*"}
+            If ofd.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            OpenAndScanFile(ofd.FileName)
+        End Using
+    End Sub
+
+    Friend Sub OpenAndScanFile(ByVal FileName As String)
+        FilePathAndName = FileName
+        lbl_FileSelected.Text = IO.Path.GetFileName(FileName)
+        CopySettingsToMeter()
+        chk_ScanPeriod.Checked = True
+        InitFileAndScanPeriod()
+    End Sub
+
+    ' Every setting box into the module variable it sets
+    Private Sub CopySettingsToMeter()
+        LAeqInterval = txt_LAeqInterval.NumericValueInteger
+        PercentileInterval = txt_PercentileInterval.NumericValueInteger
+        ReportsInterval = txt_ReportsInterval.NumericValueInteger
+        PeriodsCount = txt_PeriodsCount.NumericValueInteger
+        TimeConstImpulseInc_Sec = txt_FilterImpulseInc.NumericValue
+        TimeConstImpulseDec_Sec = txt_FilterImpulseDec.NumericValue
+        TimeConstFastInc_Sec = txt_FilterFastInc.NumericValue
+        TimeConstFastDec_Sec = txt_FilterFastDec.NumericValue
+        TimeConstSlowInc_Sec = txt_FilterSlowInc.NumericValue
+        TimeConstSlowDec_Sec = txt_FilterSlowDec.NumericValue
+        FilterImpulseLinear = chk_FilterImpulseLinear.Checked
+        FilterFastLinear = chk_FilterFastLinear.Checked
+        FilterSlowLinear = chk_FilterSlowLinear.Checked
+        TC_MinTimeForStationary_Sec = txt_TC_MinTimeFor.NumericValueInteger
+        TC_MaxTimeWithoutCT_Sec = txt_TC_MaxTimeWithout.NumericValueInteger
+        LAeqSubtractedOutliers_Coefficient = txt_SubtractOutliersCoeff.NumericValue
+        SEL_MaxSeconds = txt_SelMaxSeconds.NumericValueInteger
+        StartDayPeriod = HoursAndMinutesAndSecondsToSingle(txt_DayStart.Text)
+        StartNightPeriod = HoursAndMinutesAndSecondsToSingle(txt_NightStart.Text)
+        ReadPercentilesSet()
+        AutoMax = chk_AutoMax.Checked
+        DebugFrequencyGraph = Chk_Debug.Checked
+        RoundDisplayFreq = chk_RoundDisplayFreq.Checked
+        ScaleMax_dB = txt_SpecMaxDb.NumericValueInteger
+        ScaleMin_dB = txt_SpecMinDb.NumericValueInteger
+    End Sub
+
+    ' The box and ScanEnabled are one switch: the user stops a load with it, the module unticks it
+    Private Sub chk_ScanPeriod_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chk_ScanPeriod.CheckedChanged
+        ScanEnabled = chk_ScanPeriod.Checked
+    End Sub
+
+#End Region
+
 End Class

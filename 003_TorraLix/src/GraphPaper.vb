@@ -426,6 +426,18 @@ Public Class GraphPaper
         End If
     End Sub
 
+    ''' <summary>
+    ''' Bands whose rounded centre frequency is above f_Loud(0), the ones the equal-loudness curve
+    ''' covers: NumBands less this is the first of them.
+    ''' </summary>
+    Friend Function StandardizedBandNumber() As Integer
+        Dim n As Integer = 0
+        For i As Integer = 0 To NumBands - 1
+            If RoundFreq(Array_CentralBandFreq(i)) > f_Loud(0) Then n += 1
+        Next
+        Return n
+    End Function
+
     Public Function Find_max_index_Loud(ByVal array As Single()) As Integer
         Dim j_max As Integer
 

@@ -156,6 +156,28 @@ Module Module_Loudness
 
 #End Region
 
+#Region " Interpolation "
+
+    ''' <summary>
+    ''' Linear interpolation of ys at x, over the rising part of xs (the tables may end with extra
+    ''' or zero entries). Outside the table the end values are kept.
+    ''' </summary>
+    Friend Function Interpolate(ByVal x As Single, ByVal xs() As Single, ByVal ys() As Single) As Single
+        Dim last As Integer = 0
+        While last + 1 < Math.Min(xs.Length, ys.Length) AndAlso xs(last + 1) > xs(last)
+            last += 1
+        End While
+        If x <= xs(0) Then Return ys(0)
+        If x >= xs(last) Then Return ys(last)
+        Dim i As Integer = 0
+        While xs(i + 1) < x
+            i += 1
+        End While
+        Return ys(i) + (ys(i + 1) - ys(i)) * (x - xs(i)) / (xs(i + 1) - xs(i))
+    End Function
+
+#End Region
+
 #Region " Definitions "
 
     ' ---------------------------------------------------------------

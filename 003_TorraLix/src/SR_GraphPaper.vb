@@ -38,8 +38,9 @@ Module GraphPaperModule
 
                 ' The bitmap is reallocated only when the size changes, so repeated calls keep the
                 ' same bitmap and what is drawn on it.
+                ' 32 bits a pixel: Mono's GDI+ shows no 24-bit image in a picture box.
                 If .Image Is Nothing OrElse .Image.Width <> .ClientSize.Width OrElse .Image.Height <> .ClientSize.Height Then
-                    .Image = New Bitmap(.ClientRectangle.Width, .ClientRectangle.Height, System.Drawing.Imaging.PixelFormat.Format24bppRgb)
+                    .Image = New Bitmap(.ClientRectangle.Width, .ClientRectangle.Height, System.Drawing.Imaging.PixelFormat.Format32bppRgb)
                 End If
             End If
         End With

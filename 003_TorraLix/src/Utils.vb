@@ -16,6 +16,14 @@ Module Utils
    End Sub
 
    '------------------------------------------------------------------------------------------------------------------------
+   ' NUMBERS
+   '------------------------------------------------------------------------------------------------------------------------
+   ' Val reads digits up to the first character it cannot use, so "10x" reads as 10
+   Friend Function Val_Int(ByVal s As String) As Integer
+      Return CInt(Val(s))
+   End Function
+
+   '------------------------------------------------------------------------------------------------------------------------
    ' REPLACE EVERY SEQUENCE OF SPACES AND TABS WITH A SINGLE SPACE
    '------------------------------------------------------------------------------------------------------------------------
    Friend Function ReplaceMultipleSpacesAndTabAndTrim(ByVal s As String) As String
@@ -61,5 +69,15 @@ Module Utils
          Thread.Sleep(1)
       Loop While Key(WaitKey)
    End Sub
+
+End Module
+
+Module Pribevel
+
+   Friend ReadOnly Property OperatingSystemIsWindows As Boolean
+      Get
+         Return Environment.OSVersion.Platform = PlatformID.Win32NT
+      End Get
+   End Property
 
 End Module

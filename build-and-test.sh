@@ -3,9 +3,10 @@
 set -u
 cd "$(dirname "$0")"
 gcc -shared -fPIC -o stubs/libwinmm.so stubs/winmm.c || exit 1
+gcc -shared -fPIC -o stubs/libuser32.so stubs/user32.c -lX11 || exit 1
 dotnet build MeterTests/MeterTests.vbproj -nologo -v q || exit 1
 out=$(mktemp)
-(cd MeterTests/bin/Debug/net48 && LD_LIBRARY_PATH="$PWD/../../../../stubs" MONO_IOMAP=all xvfb-run -a mono xunit.console.exe MeterTests.dll -parallel none) 2>&1 | tee "$out"
+(cd MeterTests/bin/Debug/net48 && PATH="$PWD/../../../../stubs:$PATH" LD_LIBRARY_PATH="$PWD/../../../../stubs" MONO_IOMAP=all xvfb-run -a mono xunit.console.exe MeterTests.dll -parallel none) 2>&1 | tee "$out"
 summary=$(grep -o 'Total: [0-9]*, Errors: [0-9]*, Failed: [0-9]*, Skipped: [0-9]*' "$out" | tail -n 1)
 rm -f "$out"
 [ -n "$summary" ] || { echo "0 passed, 1 failed"; exit 1; }

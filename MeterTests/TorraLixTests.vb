@@ -13,7 +13,10 @@ Public Class TorraLixTests
     Public Sub Dispose() Implements IDisposable.Dispose
         Global.TorraLix.My.MyProject.Forms.Form1 = Nothing
         Directory.Delete(Folder, True)
+        IO.File.Delete(ConfigFile)
     End Sub
+
+    Private Shared ReadOnly ConfigFile As String = Path.Combine(Application.StartupPath, "TorraLix_Config.txt")
 
     ' The program's default Form1, shown, so its Load has run
     Private Shared Function OpenForm1() As Form1
@@ -26,7 +29,7 @@ Public Class TorraLixTests
     ' (index 17) is at level(row time), the other bands at 0 dB
     Private Function WriteBandFile(ByVal start As DateTime, ByVal rows As Integer, ByVal level As Func(Of DateTime, Double)) As String
         Dim name As String = Path.Combine(Folder, start.ToString("yyyy-MM-dd") & "_31_20_20000_log_125_Lido.txt")
-        Using w As New StreamWriter(name)
+        Using w As New StreamWriter(name, True)
             For r As Integer = 0 To rows - 1
                 Dim t As DateTime = start.AddMilliseconds(125 * r)
                 Dim bands(30) As String
@@ -129,6 +132,117 @@ Public Class TorraLixTests
         f.txt_SendMail_Destinations.Text = ""
         f.TestSendMail(90, "Lido")
         Assert.Equal(sent + 1, Module_SendMail.MailsCounter)
+    End Sub
+
+    <Fact>
+    Public Sub FollowingTakesTheAppendedRowsIntoTheNextDaysFileWithShortReports()
+        Dim yesterday As String = WriteBandFile(Today.AddDays(-1).AddHours(10), 80, Function(t) 60)
+        Dim f As Form1 = OpenForm1()
+        f.OpenAndScanFile(yesterday)
+        WriteBandFile(Today.AddHours(10), 80, Function(t) 60)
+        ReportsInterval = 0
+        Raise(f.Timer1, "OnTick")
+        Assert.Equal(Today, RowDateTime.Date)
+        Assert.Equal(160, DataArray1.GetNumEntries)
+        Assert.Contains("SHORT REPORT", f.TextBox_Reports.Text)
+        WriteBandFile(Today.AddHours(10).AddSeconds(10), 8, Function(t) 60)
+        Raise(f.Timer1, "OnTick")
+        Assert.Equal(168, DataArray1.GetNumEntries)
+        Assert.True(f.chk_ScanPeriod.Checked)
+    End Sub
+
+    <Fact>
+    Public Sub FollowingStopsWhenNoNextFileCanComeAndImmediateReportsAreSaved()
+        Dim old As String = WriteBandFile(Today.AddDays(-3).AddHours(10), 80, Function(t) 60)
+        Dim f As Form1 = OpenForm1()
+        f.OpenAndScanFile(old)
+        f.Chk_Immediate.Checked = True
+        Raise(f.Timer1, "OnTick")
+        Assert.False(f.chk_ScanPeriod.Checked)
+        Assert.False(ScanEnabled)
+        Assert.False(f.Chk_Immediate.Checked)
+        Dim report As String = ReportsPath & "\" & RowDateTime.ToString("yyyy-MM-dd_HH-mm") & "_Immediate_Lido.txt"
+        Assert.Contains("End of Immediate interval", IO.File.ReadAllText(report))
+        IO.File.Delete(report)
+    End Sub
+
+    <Fact>
+    Public Sub SettingsAreSavedLoadedAndReadAtStartSkippingLinesThatCantBeUsed()
+        Dim f As Form1 = OpenForm1()
+        f.txt_LAeqInterval.NumericValue = 30
+        f.txt_DayStart.Text = "07:00"
+        f.chk_AutoMax.Checked = True
+        f.btn_SaveConfig.PerformClick()
+        f.txt_LAeqInterval.NumericValue = 5
+        f.chk_AutoMax.Checked = False
+        f.btn_LoadConfig.PerformClick()
+        Assert.Equal(30, f.txt_LAeqInterval.NumericValue)
+        Assert.True(f.chk_AutoMax.Checked)
+
+        IO.File.WriteAllLines(ConfigFile, {"txt_LAeqInterval = 20", "no such box = 1", "chk_AutoMax = perhaps",
+                                           "LoudnessType = ISO_Z", "txt_PeriodsCount = 4", "txt_DayStart = 05:30"})
+        Global.TorraLix.My.MyProject.Forms.Form1 = Nothing
+        f = OpenForm1()
+        Assert.Equal(20, f.txt_LAeqInterval.NumericValue)
+        Assert.Equal(4, f.txt_PeriodsCount.NumericValue)
+        Assert.Equal("05:30", f.txt_DayStart.Text)
+        Assert.False(f.chk_AutoMax.Checked)
+        Assert.Equal(Module_Loudness.LoudnessTypes.ISO_A, Module_Loudness.LoudnessType)
+    End Sub
+
+    <Fact>
+    Public Sub PanelsFoldAndTheSplitGoesToTheClickedBox()
+        Dim f As Form1 = OpenForm1()
+        Dim designed As Integer = f.GroupBox6.Height
+        Raise(f.GroupBox6, "OnClick")
+        Assert.True(f.GroupBox6.Height < 20)
+        Raise(f.GroupBox6, "OnClick")
+        Assert.Equal(designed, f.GroupBox6.Height)
+        Raise(f.GroupBox_Reports, "OnClick")
+        Assert.True(f.SplitContainer1.Panel1Collapsed)
+        Raise(f.GroupBox_Reports, "OnClick")
+        Assert.False(f.SplitContainer1.Panel1Collapsed Or f.SplitContainer1.Panel2Collapsed)
+    End Sub
+
+    <Fact>
+    Public Sub TheTimeGraphDragsAndZoomsAndBandsAreSelectedAndMarked()
+        Dim file As String = WriteBandFile(New DateTime(2026, 6, 1, 10, 0, 0), 20 * 60 * 8, Function(t) 60)
+        Dim f As Form1 = OpenForm1()
+        f.OpenAndScanFile(file)
+        Assert.Equal(9600 \ 2, CInt(DeltaSamples))
+        Dim scale As Single = GraphPaper1.ScaleHorizontal
+        Raise(f.pbox_TimeGraph, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 300, 100, 0))
+        Raise(f.pbox_TimeGraph, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 250, 100, 0))
+        Raise(f.pbox_TimeGraph, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 250, 100, 0))
+        Assert.Equal(9600 \ 2 - 50 * scale, DeltaSamples, 0)
+        Raise(f.pbox_TimeGraph, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 300, 100, 120))
+        Assert.Equal(scale * 0.7F, GraphPaper1.ScaleHorizontal, 3)
+
+        Dim bandWidth As Single = (f.pbox_FrequencyGraph.Image.Width - 1) / 31.0F
+        Raise(f.pbox_FrequencyGraph, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, CInt(bandWidth * 5.5), 50, 0))
+        Assert.Equal(5, LoudnessSelectedBand)
+        Raise(f.pbox_FrequencyGraph, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, CInt(bandWidth * 9.5), 50, 0))
+        Assert.Equal(9, LoudnessTestBand)
+        Raise(f.pbox_FrequencyGraph, "OnMouseLeave")
+        Assert.Equal(-1, LoudnessTestBand)
+
+        Dim line As Integer = Array.FindIndex(f.TextBox_Reports.Lines, Function(l) l.StartsWith("2026/06/01 10:15:00 LAeq"))
+        f.TextBox_Reports.SelectionStart = f.TextBox_Reports.Text.IndexOf(f.TextBox_Reports.Lines(line)) + 3
+        Raise(f.TextBox_Reports, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
+        Assert.Equal(9600 - 15 * 60 * 8 - 1, CInt(DeltaSamples))
+    End Sub
+
+    <Fact>
+    Public Sub TheIsoCurveSwitchesAndTheFrequencyGraphHides()
+        Dim f As Form1 = OpenForm1()
+        Module_Loudness.LoudnessType = Module_Loudness.LoudnessTypes.ISO_A
+        f.btn_IsoType.PerformClick()
+        Assert.Equal(Module_Loudness.LoudnessTypes.ISO_B, Module_Loudness.LoudnessType)
+        Assert.Equal("ISO 226:2007", f.btn_IsoType.Text)
+        f.btn_IsoType.PerformClick()
+        Assert.Equal("ISO 226:1994", f.btn_IsoType.Text)
+        f.chk_ShowFrequencyGraph.Checked = False
+        Assert.False(f.pbox_FrequencyGraph.Visible)
     End Sub
 
 End Class

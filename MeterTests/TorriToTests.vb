@@ -22,11 +22,6 @@ Public Class TorriToTests
         Return f
     End Function
 
-    ' Raises a control's event the way Windows Forms does, e.g. Raise(box, "OnClick")
-    Private Shared Sub Raise(ByVal c As Control, ByVal onEvent As String)
-        c.GetType.GetMethod(onEvent, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {GetType(EventArgs)}, Nothing).Invoke(c, {EventArgs.Empty})
-    End Sub
-
     Private Shared Function Field(ByVal o As Object, ByVal name As String) As Object
         Return o.GetType.GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(o)
     End Function

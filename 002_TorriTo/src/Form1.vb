@@ -57,34 +57,19 @@ Partial Public Class Form1
 
 #Region "Panels"
 
-    Private Const FoldedPanelHeight As Integer = 18
-
     ' A click on a panel folds it to its caption, or unfolds it to the height it had when the form
     ' loaded. The calibrator unfolds only after the right password.
     Private Sub GroupBoxes_Click(ByVal sender As Object, ByVal e As EventArgs) Handles GroupBox1.Click, GroupBox2.Click, GroupBox3.Click, GroupBox4.Click, GroupBox5.Click, GroupBox6.Click
         Dim g As GroupBox = CType(sender, GroupBox)
-        If g.Height > FoldedPanelHeight Then
-            g.Height = FoldedPanelHeight
-        ElseIf g Is GroupBox2 AndAlso PDB.Password <> RequestedPassword Then
+        If g Is GroupBox2 AndAlso IsFolded(g) AndAlso PDB.Password <> RequestedPassword Then
             PDB.OpenDialog(Me)
         Else
-            g.Height = PanelHeight(CInt(g.Name.Substring(8)))
+            FoldOrUnfold(g, PanelHeight(CInt(g.Name.Substring(8))))
         End If
     End Sub
 
-    ' A click on a split panel's box gives it the whole split container, a second click gives the
-    ' other one back
     Private Sub GroupBoxSplit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles GroupBox_Bands.Click, GroupBox_Spectrum.Click
-        With SplitContainer1
-            If .Panel1Collapsed Or .Panel2Collapsed Then
-                .Panel1Collapsed = False
-                .Panel2Collapsed = False
-            ElseIf sender Is GroupBox_Bands Then
-                .Panel2Collapsed = True
-            Else
-                .Panel1Collapsed = True
-            End If
-        End With
+        GiveSplitTo(SplitContainer1, CType(sender, Control))
     End Sub
 
 #End Region

@@ -166,6 +166,7 @@ Partial Public Class Form1
         For i As Integer = 1 To 6
             PanelHeight(i) = Controls.Find("GroupBox" & i, True)(0).Height
         Next
+        LoadConfig()
         GraphPaper1.ClearGraphs()
     End Sub
 
@@ -211,7 +212,9 @@ Partial Public Class Form1
         lbl_FileSelected.Text = IO.Path.GetFileName(FileName)
         CopySettingsToMeter()
         chk_ScanPeriod.Checked = True
+        sw = Stopwatch.StartNew
         InitFileAndScanPeriod()
+        ShowScannedFile()
     End Sub
 
     ' Every setting box into the module variable it sets
@@ -246,6 +249,126 @@ Partial Public Class Form1
     ' The box and ScanEnabled are one switch: the user stops a load with it, the module unticks it
     Private Sub chk_ScanPeriod_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chk_ScanPeriod.CheckedChanged
         ScanEnabled = chk_ScanPeriod.Checked
+    End Sub
+
+    Private Sub btn_OpenFolder_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn_OpenFolder.Click
+        OpenFolder()
+    End Sub
+
+    Private Sub lbl_FileSelected_Click(ByVal sender As Object, ByVal e As EventArgs) Handles lbl_FileSelected.Click
+        OpenTextFile()
+    End Sub
+
+#End Region
+
+#Region "Following"
+
+    ' While scanning, the rows appended since the last tick are analysed, the next day's file is
+    ' followed, and a short report replaces the box every ReportsInterval minutes
+    Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Timer1.Tick
+        If ScanEnabled AndAlso DataArray1 IsNot Nothing Then
+            Dim Entries As Integer
+            Do
+                Entries = DataArray1.GetNumEntries
+                ReadLastLine()
+            Loop While ScanEnabled AndAlso DataArray1.GetNumEntries > Entries
+            TestForNextDay()
+            If sw.Elapsed.TotalMinutes >= ReportsInterval Then
+                PrintPeriodicReport(ReportTypes.ShortReport)
+                sw = Stopwatch.StartNew
+            End If
+        End If
+        If Chk_Immediate.Checked AndAlso DataArray1 IsNot Nothing Then
+            PrintPeriodicReport(ReportTypes.Immediate)
+            Chk_Immediate.Checked = False
+        End If
+    End Sub
+
+#End Region
+
+#Region "Panels"
+
+    Private Sub GroupBoxes_Click(ByVal sender As Object, ByVal e As EventArgs) Handles GroupBox1.Click, GroupBox2.Click, GroupBox3.Click, GroupBox6.Click
+        Dim g As GroupBox = CType(sender, GroupBox)
+        FoldOrUnfold(g, PanelHeight(CInt(g.Name.Substring(8))))
+    End Sub
+
+    Private Sub GroupBoxSplit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles GroupBox_Reports.Click, GroupBox_TimeGraph.Click
+        GiveSplitTo(SplitContainer1, CType(sender, Control))
+    End Sub
+
+#End Region
+
+#Region "Options"
+
+    Private Sub btn_IsoType_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn_IsoType.Click
+        LoudnessType = If(LoudnessType = LoudnessTypes.ISO_A, LoudnessTypes.ISO_B, LoudnessTypes.ISO_A)
+        btn_IsoType.Text = GetLoudnessName()
+        GraphPaper1.UpdateTimeGraph()
+    End Sub
+
+    Private Sub chk_ShowFrequencyGraph_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chk_ShowFrequencyGraph.CheckedChanged
+        pbox_FrequencyGraph.Visible = chk_ShowFrequencyGraph.Checked
+    End Sub
+
+#End Region
+
+#Region "Settings"
+
+    ' Beside the program, as Name = value lines
+    Friend Function ConfigFile() As String
+        Return Application.StartupPath & "\" & Reflection.Assembly.GetExecutingAssembly.GetName.Name & "_Config.txt"
+    End Function
+
+    ' Every setting box and check box of the analyser
+    Private Iterator Function SettingControls(ByVal parent As Control) As IEnumerable(Of Control)
+        For Each c As Control In parent.Controls
+            If (TypeOf c Is TextBox AndAlso c IsNot TextBox_Reports) OrElse _
+               (TypeOf c Is CheckBox AndAlso c IsNot chk_ScanPeriod AndAlso c IsNot Chk_Immediate) Then Yield c
+            For Each child As Control In SettingControls(c)
+                Yield child
+            Next
+        Next
+    End Function
+
+    Private Sub btn_SaveConfig_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn_SaveConfig.Click
+        Dim lines As New List(Of String) From {" Analyser settings", "=============================================="}
+        For Each c As Control In SettingControls(Me)
+            If TypeOf c Is CheckBox Then
+                lines.Add(c.Name & " = " & CType(c, CheckBox).Checked.ToString)
+            Else
+                lines.Add(c.Name & " = " & c.Text)
+            End If
+        Next
+        lines.Add("LoudnessType = " & LoudnessType.ToString)
+        IO.File.WriteAllLines(ConfigFile, lines)
+    End Sub
+
+    Private Sub btn_LoadConfig_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btn_LoadConfig.Click
+        LoadConfig()
+    End Sub
+
+    ' A line whose name or value the program can't use is skipped, and the rest still load
+    Private Sub LoadConfig()
+        If Not IO.File.Exists(ConfigFile) Then Exit Sub
+        Dim settings As List(Of Control) = SettingControls(Me).ToList
+        For Each line As String In IO.File.ReadAllLines(ConfigFile)
+            Dim i As Integer = line.IndexOf("="c)
+            If i < 0 Then Continue For
+            Dim name As String = line.Substring(0, i).Trim
+            Dim value As String = line.Substring(i + 1).Trim
+            Dim c As Control = settings.Find(Function(s) s.Name = name)
+            Dim checked As Boolean
+            Dim iso As LoudnessTypes
+            If name = "LoudnessType" Then
+                If [Enum].TryParse(value, iso) Then LoudnessType = iso
+            ElseIf TypeOf c Is CheckBox Then
+                If Boolean.TryParse(value, checked) Then CType(c, CheckBox).Checked = checked
+            ElseIf c IsNot Nothing Then
+                c.Text = value
+            End If
+        Next
+        btn_IsoType.Text = GetLoudnessName()
     End Sub
 
 #End Region

@@ -245,4 +245,47 @@ Public Class TorraLixTests
         Assert.False(f.pbox_FrequencyGraph.Visible)
     End Sub
 
+    <Fact>
+    Public Sub AnAlertMailReachesTheSmtpServer()
+        Dim f As Form1 = OpenForm1()
+        Module_SendMail.TestOnly = False
+        f.txt_SendMail_SMTP.Text = Environment.GetEnvironmentVariable("TEST_SMTP_HOST")
+        f.txt_SendMail_Sender.Text = "meter@example.org"
+        f.txt_SendMail_Destinations.Text = "alerts@example.org"
+        f.txt_SendMails_MaxLAeq.NumericValue = 70
+        RowDateTime = New DateTime(2026, 6, 1, 10, 15, 0)
+        Dim sent As Integer = Module_SendMail.SentMailsCounter
+        f.TestSendMail(75.3, "Lido")
+        Dim until As DateTime = Now.AddSeconds(15)
+        While Module_SendMail.SentMailsCounter = sent AndAlso Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        End While
+        Dim mails() As String = Directory.GetFiles(Path.Combine(Environment.GetEnvironmentVariable("TEST_MAILDIR"), "new"))
+        Assert.Contains(mails, Function(m) IO.File.ReadAllText(m).Contains("LAeq alert - Lido") AndAlso IO.File.ReadAllText(m).Contains("LAeq = 75.3"))
+    End Sub
+
+    <Fact>
+    Public Sub ASavedReportIsUploadedToTheFtpFolderAndKeptHereWhenRefused()
+        Dim f As Form1 = OpenForm1()
+        RowDateTime = New DateTime(2026, 6, 1, 22, 0, 0)
+        TestSite = "Ftp"
+        f.TextBox_Reports.Text = "End of day report"
+        f.chk_SendToFtp.Checked = True
+        f.txt_FtpFolder.Text = Environment.GetEnvironmentVariable("TEST_FTP_FOLDER")
+        f.txt_FtpUserName.Text = Environment.GetEnvironmentVariable("TEST_FTP_USER")
+        f.txt_FtpPassword.Text = Environment.GetEnvironmentVariable("TEST_FTP_PASSWORD")
+        Dim name As String = "2026-06-01_22-00_EndOfDay_H22_Ftp.txt"
+        f.SaveReportText(ReportTypes.EndOfDay_H22)
+        Assert.Equal("End of day report", IO.File.ReadAllText(Path.Combine(Environment.GetEnvironmentVariable("TEST_FTP_ROOT"), name)))
+
+        f.txt_FtpPassword.Text = "wrong"
+        f.TextBox_Reports.Text = "Refused report"
+        IO.File.Delete(ReportsPath & "\" & name)
+        f.SaveReportText(ReportTypes.EndOfDay_H22)
+        Assert.Equal("Refused report", IO.File.ReadAllText(ReportsPath & "\" & name))
+        Assert.Equal("End of day report", IO.File.ReadAllText(Path.Combine(Environment.GetEnvironmentVariable("TEST_FTP_ROOT"), name)))
+        IO.File.Delete(ReportsPath & "\" & name)
+    End Sub
+
 End Class

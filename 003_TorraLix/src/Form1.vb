@@ -179,10 +179,17 @@ Partial Public Class Form1
         GraphPaper1.UpdateTimeGraph()
     End Sub
 
-    ' The report box is saved in ReportsPath, named by the report's date, its type and the site
+    ' The report box is saved in ReportsPath, named by the report's date, its type and the site,
+    ' and uploaded to the FTP folder when asked
     Friend Sub SaveReportText(ByVal ReportType As ReportTypes)
-        Dim FileName As String = ReportsPath & "\" & RowDateTime.ToString("yyyy-MM-dd_HH-mm") & "_" & ReportType.ToString & "_" & TestSite & ".txt"
-        IO.File.WriteAllText(FileName, TextBox_Reports.Text)
+        Dim FileName As String = RowDateTime.ToString("yyyy-MM-dd_HH-mm") & "_" & ReportType.ToString & "_" & TestSite & ".txt"
+        IO.File.WriteAllText(ReportsPath & "\" & FileName, TextBox_Reports.Text)
+        If Not chk_SendToFtp.Checked Then Exit Sub
+        Try
+            My.Computer.Network.UploadFile(ReportsPath & "\" & FileName, txt_FtpFolder.Text.TrimEnd("/"c) & "/" & FileName, txt_FtpUserName.Text, txt_FtpPassword.Text)
+        Catch ex As Exception
+            ' A refused login or a missing server leaves the report saved here only
+        End Try
     End Sub
 
     ' A closed LAeq interval above the alert level is mailed to the destinations

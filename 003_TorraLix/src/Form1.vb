@@ -268,6 +268,41 @@ Partial Public Class Form1
 
 #End Region
 
+#Region "Graphs"
+
+    ' The graph calls that both GraphPapers hold; the others stand in Form1.Graph.vb
+
+    Private Sub pbox_TimeGraph_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles pbox_TimeGraph.MouseDown
+        If e.Button <> MouseButtons.Left Then Exit Sub
+        LeftButtonPressed = True
+        startx = e.X : starty = e.Y
+        oldx = e.X : oldy = e.Y
+    End Sub
+
+    Private Sub pbox_TimeGraph_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles pbox_TimeGraph.MouseUp
+        LeftButtonPressed = False
+    End Sub
+
+    Private Sub pbox_FrequencyGraph_MouseClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles pbox_FrequencyGraph.MouseClick
+        GraphPaper1.SelectBand(e.X)
+    End Sub
+
+    Private Sub pbox_FrequencyGraph_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles pbox_FrequencyGraph.MouseMove
+        GraphPaper1.TestBand(e.X)
+    End Sub
+
+    Private Sub pbox_FrequencyGraph_MouseLeave(ByVal sender As Object, ByVal e As EventArgs) Handles pbox_FrequencyGraph.MouseLeave
+        GraphPaper1.TestBand(-1)
+    End Sub
+
+    ' The line is counted in the text itself: Mono's GetLineFromCharIndex counts a line break as one
+    ' character where the text holds two
+    Private Sub TextBox_Reports_MouseClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles TextBox_Reports.MouseClick
+        DecodeDateAndMoveGraphPaper(TextBox_Reports.Text.Take(TextBox_Reports.SelectionStart).Count(Function(c) c = ControlChars.Lf))
+    End Sub
+
+#End Region
+
 #Region "Following"
 
     ' While scanning, the rows appended since the last tick are analysed, the next day's file is

@@ -263,6 +263,10 @@ Public Class TorraLixTests
         End While
         Dim mails() As String = Directory.GetFiles(Path.Combine(Environment.GetEnvironmentVariable("TEST_MAILDIR"), "new"))
         Assert.Contains(mails, Function(m) IO.File.ReadAllText(m).Contains("LAeq alert - Lido") AndAlso IO.File.ReadAllText(m).Contains("LAeq = 75.3"))
+
+        f.txt_SendMail_Destinations.Text = "not an address"
+        f.TestSendMail(75.3, "Lido")
+        Assert.Contains("""not an address"" is not valid", Module_SendMail.ProgressLog)
     End Sub
 
     <Fact>

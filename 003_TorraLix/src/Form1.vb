@@ -183,10 +183,11 @@ Partial Public Class Form1
     ' and uploaded to the FTP folder when asked
     Friend Sub SaveReportText(ByVal ReportType As ReportTypes)
         Dim FileName As String = RowDateTime.ToString("yyyy-MM-dd_HH-mm") & "_" & ReportType.ToString & "_" & TestSite & ".txt"
-        IO.File.WriteAllText(ReportsPath & "\" & FileName, TextBox_Reports.Text)
+        Dim LocalFile As String = ReportsPath & "\" & FileName
+        IO.File.WriteAllText(LocalFile, TextBox_Reports.Text)
         If Not chk_SendToFtp.Checked Then Exit Sub
         Try
-            My.Computer.Network.UploadFile(ReportsPath & "\" & FileName, txt_FtpFolder.Text.TrimEnd("/"c) & "/" & FileName, txt_FtpUserName.Text, txt_FtpPassword.Text)
+            My.Computer.Network.UploadFile(LocalFile, txt_FtpFolder.Text.TrimEnd("/"c) & "/" & FileName, txt_FtpUserName.Text, txt_FtpPassword.Text)
         Catch ex As Exception
             ' A refused login or a missing server leaves the report saved here only
         End Try

@@ -25,13 +25,13 @@ Public Class TorraLixTests
         Return f
     End Function
 
-    ' A band-level file as the meter logs it: 31 bands 20-20000 Hz log, 125 mS rows; the 1 kHz band
-    ' (index 17) is at level(row time), the other bands at 0 dB
-    Private Function WriteBandFile(ByVal start As DateTime, ByVal rows As Integer, ByVal level As Func(Of DateTime, Double)) As String
-        Dim name As String = Path.Combine(Folder, start.ToString("yyyy-MM-dd") & "_31_20_20000_log_125_Lido.txt")
+    ' A band-level file as the meter logs it: 31 bands 20-20000 Hz log, rows of rowMS (125 mS unless
+    ' given); the 1 kHz band (index 17) is at level(row time), the other bands at 0 dB
+    Private Function WriteBandFile(ByVal start As DateTime, ByVal rows As Integer, ByVal level As Func(Of DateTime, Double), Optional ByVal rowMS As Integer = 125) As String
+        Dim name As String = Path.Combine(Folder, start.ToString("yyyy-MM-dd") & "_31_20_20000_log_" & rowMS & "_Lido.txt")
         Using w As New StreamWriter(name, True)
             For r As Integer = 0 To rows - 1
-                Dim t As DateTime = start.AddMilliseconds(125 * r)
+                Dim t As DateTime = start.AddMilliseconds(rowMS * r)
                 Dim bands(30) As String
                 For b As Integer = 0 To 30
                     bands(b) = If(b = 17, level(t).ToString("0.0", Globalization.CultureInfo.InvariantCulture), "0")
@@ -57,6 +57,22 @@ Public Class TorraLixTests
         Dim values() As String = percentiles.Substring(21).Split({" "c}, StringSplitOptions.RemoveEmptyEntries)
         Assert.Equal("70.0", values(2))     ' L10
         Assert.Equal("60.0", values(4))     ' L90
+    End Sub
+
+    <Fact>
+    Public Sub ASecondFileOpenedInOneSessionGetsItsOwnLevels()
+        Dim a As String = WriteBandFile(New DateTime(2025, 3, 10, 10, 0, 0), 20 * 60 * 8, Function(t) If(t.Second >= 45, 70.0, 60.0))
+        ' 19:40-20:00 at 58 dB, 20:00-22:00 at 52 dB, 22:00-22:20 at 47 dB, a row a second. By hand:
+        ' Lden = 10 log10((14 10^5.8 + 2 10^5.7 + 8 10^5.7) / 24) = 57.6
+        Dim b As String = WriteBandFile(New DateTime(2025, 3, 11, 19, 40, 0), 160 * 60,
+                                        Function(t) If(t.Hour < 20, 58.0, If(t.Hour < 22, 52.0, 47.0)), 1000)
+        Dim f As Form1 = OpenForm1()
+        f.OpenAndScanFile(a)
+        f.OpenAndScanFile(b)
+        Assert.Equal(58.0, Lday, 1)
+        Assert.Equal(52.0, Levening, 1)
+        Assert.Equal(47.0, Lnight, 1)
+        Assert.Equal(57.6, Lden, 1)
     End Sub
 
     <Fact>
@@ -152,6 +168,19 @@ Public Class TorraLixTests
     End Sub
 
     <Fact>
+    Public Sub AFileOpenedAfterAPeriodChangeStillFollowsIntoItsNextDaysFile()
+        Dim crossing As String = WriteBandFile(Today.AddDays(-5).AddHours(21).AddMinutes(59), 16 * 60, Function(t) 60)
+        Dim yesterday As String = WriteBandFile(Today.AddDays(-1).AddHours(10), 80, Function(t) 60)
+        WriteBandFile(Today.AddHours(10), 80, Function(t) 60)
+        Dim f As Form1 = OpenForm1()
+        f.txt_PeriodsCount.NumericValue = 1
+        f.OpenAndScanFile(crossing)
+        f.OpenAndScanFile(yesterday)
+        Raise(f.Timer1, "OnTick")
+        Assert.Equal(Today, RowDateTime.Date)
+    End Sub
+
+    <Fact>
     Public Sub FollowingStopsWhenNoNextFileCanComeAndImmediateReportsAreSaved()
         Dim old As String = WriteBandFile(Today.AddDays(-3).AddHours(10), 80, Function(t) 60)
         Dim f As Form1 = OpenForm1()
@@ -164,6 +193,22 @@ Public Class TorraLixTests
         Dim report As String = ReportsPath & "\" & RowDateTime.ToString("yyyy-MM-dd_HH-mm") & "_Immediate_Lido.txt"
         Assert.Contains("End of Immediate interval", IO.File.ReadAllText(report))
         IO.File.Delete(report)
+    End Sub
+
+    <Fact>
+    Public Sub OpenFolderAndAClickOnTheFileNameHandTheirPathsToTheDesktopsOpener()
+        Dim log As String = Path.Combine(Folder, "opened.log")
+        Environment.SetEnvironmentVariable("XDG_OPEN_LOG", log)
+        Dim file As String = WriteBandFile(New DateTime(2026, 6, 1, 10, 0, 0), 8, Function(t) 60)
+        Dim f As Form1 = OpenForm1()
+        f.OpenAndScanFile(file)
+        f.btn_OpenFolder.PerformClick()
+        Raise(f.lbl_FileSelected, "OnClick")
+        Dim until As DateTime = Now.AddSeconds(10)
+        While Not (IO.File.Exists(log) AndAlso IO.File.ReadAllLines(log).Length = 2) AndAlso Now < until
+            Threading.Thread.Sleep(50)
+        End While
+        Assert.Equal({Folder, file}, IO.File.ReadAllLines(log).OrderBy(Function(l) l.Length))
     End Sub
 
     <Fact>
@@ -215,6 +260,8 @@ Public Class TorraLixTests
         Raise(f.pbox_TimeGraph, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 250, 100, 0))
         Raise(f.pbox_TimeGraph, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 250, 100, 0))
         Assert.Equal(9600 \ 2 - 50 * scale, DeltaSamples, 0)
+        Raise(f.pbox_TimeGraph, "OnMouseEnter")
+        Assert.True(f.pbox_TimeGraph.Focused)
         Raise(f.pbox_TimeGraph, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 300, 100, 120))
         Assert.Equal(scale * 0.7F, GraphPaper1.ScaleHorizontal, 3)
 

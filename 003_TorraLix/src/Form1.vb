@@ -220,6 +220,7 @@ Partial Public Class Form1
         lbl_FileSelected.Text = IO.Path.GetFileName(FileName)
         CopySettingsToMeter()
         chk_ScanPeriod.Checked = True
+        PeriodsCounter = 0
         sw = Stopwatch.StartNew
         InitFileAndScanPeriod()
         ShowScannedFile()
@@ -282,6 +283,11 @@ Partial Public Class Form1
 
     Private Sub pbox_TimeGraph_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles pbox_TimeGraph.MouseUp
         LeftButtonPressed = False
+    End Sub
+
+    ' Mono sends the wheel to the control that has the keyboard focus, so the graph takes it
+    Private Sub pbox_TimeGraph_MouseEnter(ByVal sender As Object, ByVal e As EventArgs) Handles pbox_TimeGraph.MouseEnter
+        pbox_TimeGraph.Focus()
     End Sub
 
     Private Sub pbox_FrequencyGraph_MouseClick(ByVal sender As Object, ByVal e As MouseEventArgs) Handles pbox_FrequencyGraph.MouseClick

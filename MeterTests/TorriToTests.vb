@@ -58,13 +58,14 @@ Public Class TorriToTests
     End Sub
 
     <Fact>
-    Public Sub TheCalibratorUnfoldsOnlyAfterTheRightPassword()
+    Public Sub TheCalibratorStartsFoldedAndUnfoldsOnlyAfterTheRightPassword()
+        ' Saved with the panel open
+        File.WriteAllText(IniFile, "GroupBox2_Height = 200" & vbCrLf)
         Dim f As Form1 = OpenForm1()
-        Dim designed As Integer = f.GroupBox2.Height
+        Dim designed As Integer = CType(Field(f, "PanelHeight"), Integer())(2)
         Dim pdb As PasswordDialogBox = CType(Field(f, "PDB"), PasswordDialogBox)
-        Raise(f.GroupBox2, "OnClick")
         Dim folded As Integer = f.GroupBox2.Height
-        Assert.True(folded < designed)
+        Assert.True(folded < 20)
         ' Cancelled
         Raise(f.GroupBox2, "OnClick")
         Assert.True(pdb.Visible)
@@ -109,6 +110,16 @@ Public Class TorriToTests
         f.cmb_Samples.Text = "32768"
         Raise(f.cmb_Samples, "OnDropDown")
         Assert.Equal("32768", f.cmb_Samples.Text)
+    End Sub
+
+    <Fact>
+    Public Sub TheSamplesBoxDrawsItsNumberOnOneLine()
+        Dim f As Form1 = OpenForm1()
+        Using bmp As New Bitmap(30, 40), g As Graphics = Graphics.FromImage(bmp)
+            Raise(f.cmb_Samples, "OnDrawItem", New DrawItemEventArgs(g, f.cmb_Samples.Font, New Rectangle(0, 0, 30, 40), 2, DrawItemState.ComboBoxEdit))
+            Dim inked As Integer = Enumerable.Range(0, 40).Count(Function(y) Enumerable.Range(0, 30).Any(Function(x) bmp.GetPixel(x, y).ToArgb <> f.cmb_Samples.BackColor.ToArgb))
+            Assert.InRange(inked, 1, f.cmb_Samples.Font.Height)
+        End Using
     End Sub
 
     <Fact>

@@ -45,6 +45,8 @@ Partial Public Class Form1
         cmb_Spec_Window_DropDown(Nothing, Nothing)
         cmb_Samples_DropDown(Nothing, Nothing)
         Load_INI()
+        ' The calibrator opens only behind its password
+        If PDB.Password <> RequestedPassword Then GroupBox2.Height = FoldedPanelHeight
         EventsAreEnabled = True
         Me.Opacity = 1
     End Sub

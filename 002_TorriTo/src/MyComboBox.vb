@@ -42,7 +42,7 @@ Friend Class MyComboBox
         End Using
         If e.Index >= 0 Then
             Dim r As New Rectangle(e.Bounds.Left + TextPosition, e.Bounds.Top, e.Bounds.Width - TextPosition, e.Bounds.Height)
-            TextRenderer.DrawText(e.Graphics, GetItemText(Items(e.Index)), Font, r, fore, TextFormatFlags.Left Or TextFormatFlags.VerticalCenter)
+            TextRenderer.DrawText(e.Graphics, GetItemText(Items(e.Index)), Font, r, fore, TextFormatFlags.Left Or TextFormatFlags.VerticalCenter Or TextFormatFlags.SingleLine)
         End If
         MyBase.OnDrawItem(e)
     End Sub

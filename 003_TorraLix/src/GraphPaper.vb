@@ -433,7 +433,7 @@ Public Class GraphPaper
     Friend Function StandardizedBandNumber() As Integer
         Dim n As Integer = 0
         For i As Integer = 0 To NumBands - 1
-            If RoundFreq(Array_CentralBandFreq(i)) > f_Loud(0) Then n += 1
+            If StandardFreq(i) > f_Loud(0) Then n += 1
         Next
         Return n
     End Function

@@ -51,4 +51,28 @@ Public Class AudioElaborationTests
         Assert.NotEqual(dragged, Picture(f))
     End Sub
 
+    <Fact>
+    Public Sub TheNewerLoudnessCurveIsDrawnOverA34BandFile()
+        Dim file As String = Path.Combine(Folder, "2026-06-01_34_10_20000_log_125_Lido.txt")
+        Using w As New StreamWriter(file)
+            For r As Integer = 0 To 10 * 8 - 1
+                w.WriteLine(New DateTime(2026, 6, 1, 10, 0, 0).AddMilliseconds(125 * r).ToString("HH:mm:ss fff") & vbTab & String.Join(vbTab, Enumerable.Repeat("50", 34)))
+            Next
+        End Using
+        Dim f As Form1 = Global.Audio_Elaboration.My.MyProject.Forms.Form1
+        f.Show()
+        Module_Loudness.LoudnessType = Module_Loudness.LoudnessTypes.ISO_B
+        LoudnessSelectedBand = 17
+        Try
+            f.OpenAndScanFile(file)
+        Finally
+            Module_Loudness.LoudnessType = Module_Loudness.LoudnessTypes.ISO_A
+        End Try
+        ' The curve's mark over band 31, the last that it reaches, red or blue
+        Dim bmp As New Bitmap(f.pbox_FrequencyGraph.Image)
+        Dim x As Integer = CInt((bmp.Width - 1) / 34.0F * 31.5F)
+        Dim marks() As Integer = {Color.Red.ToArgb, Color.FromArgb(70, 80, 240).ToArgb}
+        Assert.Contains(Enumerable.Range(0, bmp.Height), Function(y) marks.Contains(bmp.GetPixel(x, y).ToArgb))
+    End Sub
+
 End Class

@@ -49,12 +49,14 @@ Public Class TorraLixTests
         Dim file As String = WriteBandFile(New DateTime(2026, 6, 1, 10, 0, 0), 20 * 60 * 8,
                                            Function(t) If(t.Second >= 45, 70.0, 60.0))
         Dim f As Form1 = OpenForm1()
+        f.Txt_Percentiles_levels.Text = "0 5 10 50 90 95 99"
         f.OpenAndScanFile(file)
 
         Assert.Contains("2026/06/01 10:15:00 LAeq = 65.1", f.TextBox_Reports.Text)
         Assert.Equal(65.1, Lday, 1)
         Dim percentiles As String = f.TextBox_Reports.Lines.First(Function(l) l.StartsWith("2026/06/01 10:15:00  "))
         Dim values() As String = percentiles.Substring(21).Split({" "c}, StringSplitOptions.RemoveEmptyEntries)
+        Assert.Equal("70.0", values(0))     ' L0, the highest level
         Assert.Equal("70.0", values(2))     ' L10
         Assert.Equal("60.0", values(4))     ' L90
     End Sub
@@ -73,6 +75,36 @@ Public Class TorraLixTests
         Assert.Equal(52.0, Levening, 1)
         Assert.Equal(47.0, Lnight, 1)
         Assert.Equal(57.6, Lden, 1)
+    End Sub
+
+    <Fact>
+    Public Sub WithNoPeriodsToCountTheNightAfter22StaysNight()
+        Dim file As String = WriteBandFile(New DateTime(2026, 6, 1, 21, 50, 0), 20 * 60, Function(t) If(t.Hour < 22, 52.0, 47.0), 1000)
+        Dim f As Form1 = OpenForm1()
+        f.txt_PeriodsCount.NumericValue = 0
+        f.OpenAndScanFile(file)
+        Assert.Equal(52.0, Levening, 1)
+        Assert.Equal(47.0, Lnight, 1)
+    End Sub
+
+    <Fact>
+    Public Sub ASingleEventIsSummedOverItsRowTime()
+        ' 10 s at 80 dB over 40 dB, in rows of 125 mS, in the first of 16 minutes (one LAeq interval
+        ' brings the SEL section into the report). By hand: SEL = 10 log10(10 s 10^8) = 90.0
+        Dim file As String = WriteBandFile(New DateTime(2026, 6, 1, 10, 0, 0), 16 * 60 * 8, Function(t) If(t.Minute = 0 And t.Second >= 20 And t.Second < 30, 80.0, 40.0))
+        Dim f As Form1 = OpenForm1()
+        f.OpenAndScanFile(file)
+        Dim sel As String = f.TextBox_Reports.Lines.First(Function(l) l.StartsWith("2026/06/01 10:00:2"))
+        Assert.Equal(90.0, Double.Parse(sel.Substring(24).Split({" "c}, StringSplitOptions.RemoveEmptyEntries)(0), Globalization.CultureInfo.InvariantCulture), 1)
+    End Sub
+
+    <Fact>
+    Public Sub ATonalComponentWithBriefGapsIsFoundAfterItsStationaryTime()
+        ' The 1 kHz band stands out but for 5 s each minute, shorter than the 90 s a search may wait
+        Dim file As String = WriteBandFile(New DateTime(2026, 6, 1, 10, 0, 0), 20 * 60 * 8, Function(t) If(t.Second < 5, 0.0, 60.0))
+        Dim f As Form1 = OpenForm1()
+        f.OpenAndScanFile(file)
+        Assert.Contains(" CT at 1002.374 Hz", f.TextBox_Reports.Text)
     End Sub
 
     <Fact>

@@ -220,20 +220,22 @@ Module Module_Loudness
     ' ---------------------------------------------------------------
     Private Af_isoB As Single() = {0.532F, 0.506F, 0.48F, 0.455F, 0.432F, 0.409F, 0.387F, 0.367F, 0.349F, 0.33F, 0.315F, 0.301F, 0.288F, _
                                          0.276F, 0.267F, 0.259F, 0.253F, 0.25F, 0.246F, 0.244F, 0.243F, 0.243F, 0.243F, 0.242F, 0.242F, _
-                                         0.245F, 0.254F, 0.271F, 0.301F}
+                                         0.245F, 0.254F, 0.271F, 0.301F, _
+                                         0.301F, 0.301F, 0.301F, 0.301F, 0.301F}
 
     ''' <summary>
-    ''' Every ISO 226:2007 table holds 29 entries, indices 0 to 28, so a band index of 29 or more
-    ''' throws IndexOutOfRangeException. The ISO 226:1994 tables repeat the 12500 Hz coefficients at
-    ''' indices 29 to 33.
+    ''' Every ISO 226:2007 table holds the 29 bands at indices 0 to 28 and, like the ISO 226:1994
+    ''' tables, repeats the 12500 Hz coefficients at indices 29 to 33, for files of up to 34 bands.
     ''' </summary>
     Private Lu_isoB As Single() = {-31.6F, -27.2F, -23.0F, -19.1F, -15.9F, -13.0F, -10.3F, -8.1F, -6.2F, -4.5F, -3.1F, -2.0F, -1.1F, _
                                                       -0.4F, 0.0F, 0.3F, 0.5F, 0.0F, -2.7F, -4.1F, -1.0F, 1.7F, 2.5F, 1.2F, _
-                                                      -2.1F, -7.1F, -11.2F, -10.7F, -3.1F}
+                                                      -2.1F, -7.1F, -11.2F, -10.7F, -3.1F, _
+                                                      -3.1F, -3.1F, -3.1F, -3.1F, -3.1F}
 
     Private Tf_isoB As Single() = {78.5F, 68.7F, 59.5F, 51.1F, 44.0F, 37.5F, 31.5F, 26.5F, 22.1F, 17.9F, 14.4F, 11.4F, 8.6F, _
                                                       6.2F, 4.4F, 3.0F, 2.2F, 2.4F, 3.5F, 1.7F, -1.3F, -4.2F, -6.0F, -5.4F, -1.5F, _
-                                                      6.0F, 12.6F, 13.9F, 12.3F}
+                                                      6.0F, 12.6F, 13.9F, 12.3F, _
+                                                      12.3F, 12.3F, 12.3F, 12.3F, 12.3F}
 
 #End Region
 

@@ -72,7 +72,7 @@ Module Module_SendMail
             mail.Body = Body
          End If
 
-         mail.Priority = Net.Mail.MailPriority.Normal ' High/Normal/Low
+         mail.Priority = If(HighPriority, Net.Mail.MailPriority.High, Net.Mail.MailPriority.Normal) ' High/Normal/Low
          If AttachmentFiles IsNot Nothing Then
             AttachmentFiles = AttachmentFiles.Replace(vbCrLf, ";")
             Dim AttachmentNames = AttachmentFiles.Split(New Char() {";"c})
@@ -90,6 +90,7 @@ Module Module_SendMail
             smtp.Host = SmtpHost
          Else
             ProgressLog &= "ERROR : Invalid SMTP Host" & vbCrLf & vbCrLf
+            Exit Sub
          End If
          smtp.Credentials = New Net.NetworkCredential(UserName, Password)
 
@@ -123,6 +124,9 @@ Module Module_SendMail
    '  Connect the CallBack and check the errors
    ' ==========================================================================================
    Private Sub SendCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
+
+      ' Invalid certifications are accepted for this send only
+      System.Net.ServicePointManager.ServerCertificateValidationCallback = Nothing
 
       If e.Cancelled Then
          ProgressLog &= "ERROR : Send mail cancelled" & vbCrLf & vbCrLf

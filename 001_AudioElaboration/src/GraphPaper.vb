@@ -125,8 +125,8 @@ Public Class GraphPaper
 
         If hpix < 1 Or wpix < 1 Then Exit Sub
 
-        With Graphics.FromImage(PB_TimeGraph.Image)
-
+        Using g As Graphics = Graphics.FromImage(PB_TimeGraph.Image)
+        With g
 
             .Clear(BackColor)
 
@@ -348,6 +348,7 @@ Public Class GraphPaper
             PB_TimeGraph.Invalidate()
 
         End With
+        End Using
 
 
     End Sub
@@ -406,7 +407,7 @@ Public Class GraphPaper
         'calcoliamo la lunghezza di ogni barra
         Dim barlength As Single = CSng(wpix / NumBands)
 
-        Dim g As Graphics = Graphics.FromImage(PB_FrequencyGraph.Image)
+        Using g As Graphics = Graphics.FromImage(PB_FrequencyGraph.Image)
         With g
 
             'sfondo delle Y
@@ -506,6 +507,7 @@ Public Class GraphPaper
                 xbar += barlength
 
             Next
+            barFont.Dispose()
 
             'Ricerca della massima banda rilevata
             '------------------------------------
@@ -561,6 +563,7 @@ Public Class GraphPaper
             End If
 
         End With
+        End Using
 
         PB_FrequencyGraph.Refresh()
 
@@ -630,11 +633,11 @@ Public Class GraphPaper
 
         If PB_TimeGraph.Image.Width < 1 Then Exit Sub
 
-        With Graphics.FromImage(PB_TimeGraph.Image)
+        Using g As Graphics = Graphics.FromImage(PB_TimeGraph.Image)
 
-            .Clear(BackColor)
+            g.Clear(BackColor)
 
-        End With
+        End Using
 
         InitPictureboxImage(PB_FrequencyGraph)
         If PB_FrequencyGraph.Image Is Nothing Then Exit Sub
@@ -643,11 +646,11 @@ Public Class GraphPaper
 
         If PB_FrequencyGraph.Image.Width < 1 Then Exit Sub
 
-        With Graphics.FromImage(PB_FrequencyGraph.Image)
+        Using g As Graphics = Graphics.FromImage(PB_FrequencyGraph.Image)
 
-            .Clear(BackColor)
+            g.Clear(BackColor)
 
-        End With
+        End Using
 
         PB_TimeGraph.Refresh()
         PB_FrequencyGraph.Refresh()

@@ -182,14 +182,18 @@ Public Class GraphPaper
         If PB_TimeGraph.Image.Height < 1 Then Return
         If PB_TimeGraph.Image.Width < 1 Then Return
 
-        Graphics.FromImage(PB_TimeGraph.Image).Clear(BackColor)
+        Using g As Graphics = Graphics.FromImage(PB_TimeGraph.Image)
+            g.Clear(BackColor)
+        End Using
 
         InitPictureboxImage(PB_FrequencyGraph)
         If PB_FrequencyGraph.Image Is Nothing Then Return
         If PB_FrequencyGraph.Image.Height < 1 Then Return
         If PB_FrequencyGraph.Image.Width < 1 Then Return
 
-        Graphics.FromImage(PB_FrequencyGraph.Image).Clear(BackColor)
+        Using g As Graphics = Graphics.FromImage(PB_FrequencyGraph.Image)
+            g.Clear(BackColor)
+        End Using
 
         PB_TimeGraph.Refresh()
         PB_FrequencyGraph.Refresh()
@@ -253,7 +257,7 @@ Public Class GraphPaper
             Dim col() As String = Split(line, vbTab)
             ' Column 0 is skipped; bands are read from columns 1..NumBands. A shorter line returns
             ' after the clear without drawing bars or refreshing.
-            If col.Length <= NumBands Then Exit Sub
+            If col.Length <= NumBands Then g.Dispose() : Exit Sub
             For i As Integer = 0 To NumBands - 1
                 ' Val returns 0 for a non-numeric field.
                 Array_Loud(i) = Val(col(i + 1))
@@ -388,9 +392,13 @@ Public Class GraphPaper
         If DebugString <> "" Then
             g.FillRectangle(m_backbrush, 2, 2, 1800, 55)
 
-            g.DrawString(DebugString, New Font("Lucida console", 11, FontStyle.Bold), Brushes.Black, 5, 5)
+            Using fnt As New Font("Lucida console", 11, FontStyle.Bold)
+                g.DrawString(DebugString, fnt, Brushes.Black, 5, 5)
+            End Using
         End If
 
+        fnt0.Dispose()
+        g.Dispose()
         PB_FrequencyGraph.Refresh()
     End Sub
 
@@ -518,11 +526,13 @@ Public Class GraphPaper
         ' Checked before any DecibelToY call, since an empty or inverted range breaks the mapping.
         If ScaleMin_dB >= ScaleMax_dB Then
             g.DrawString(" INVALID PARAMS", Font_Scale, Brushes.Black, 24, 24)
+            g.Dispose()
             Return
         End If
 
         If DataArray1 Is Nothing Then
             g.DrawString(" FILE NOT FOUND", Font_Scale, Brushes.Black, 24, 24)
+            g.Dispose()
             PB_TimeGraph.Refresh()
 
             UpdateFrequencyGraph("", "")
@@ -715,6 +725,7 @@ Public Class GraphPaper
         DrawHilightedString(g, "LAeq " + MS.LAeq.ToString("0.0", GCI), Brush_Trace2, BorderLeft + 80, 2)
         DrawHilightedString(g, "LAf " + MS.LAF.ToString("0.0", GCI), Brush_Trace3, wpix - 135, 2)
         DrawHilightedString(g, "LAs " + MS.LAS.ToString("0.0", GCI), Brush_Trace4, wpix - 64, 2)
+        g.Dispose()
 
         ' Invalidate only queues a repaint, unlike the Refresh used for the frequency graph.
         PB_TimeGraph.Invalidate()    ' The effective update

@@ -135,10 +135,20 @@ Public Class TorriToTests
         f.cmb_AudioInDevices.SelectedIndex = 1
         f.SelectedAudioOut = 3
         Raise(f.GroupBox6, "OnClick")
-        f.Close()
+        ' Written where the decimal separator is a comma
+        ZeroCalibration = 0.5
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
+        Try
+            f.Close()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
         Global.TorriTo.My.MyProject.Forms.Form1 = Nothing
+        ZeroCalibration = 0
 
         f = OpenForm1()
+        Assert.Equal(0.5F, ZeroCalibration)
         Assert.Equal("Lido", f.txt_Site.Text)
         Assert.Equal(2.5, f.txt_Calibration.NumericValue)
         Assert.False(f.chk_SpecLog.Checked)

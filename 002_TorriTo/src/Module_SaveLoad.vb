@@ -242,7 +242,7 @@ Friend Module Module_SaveLoad
 					Case "CalibSelectedBand" : CalibSelectedBand = Val_Int(s)
 
 					' Special controls (without user interface)
-					Case "ZeroCalibration" : ZeroCalibration = CSng(Val(s))
+					Case "ZeroCalibration" : ZeroCalibration = CSng(Val_Double(s))
 					Case "MeterSamplesMillisec" : MeterSamplesMillisec = CInt(Val(s))
 
 				End Select

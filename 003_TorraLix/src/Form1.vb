@@ -1,7 +1,15 @@
+#Region "Imports"
 Imports System.Threading
+#End Region ' Imports
+
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
+
+    ' ==============================================================================
+    '   DESIGNER Objects
+    ' ==============================================================================
+#Region "DESIGNER Objects"
 
     ''' <summary>
     ''' InitializeComponent creates the controls declared below, so no control may be used before
@@ -128,6 +136,7 @@ Partial Public Class Form1
     Friend WithEvents Lbl_LCPeak As System.Windows.Forms.Label
     Friend WithEvents Lbl_LCPeakMax As System.Windows.Forms.Label
     Friend WithEvents Chk_Immediate As System.Windows.Forms.CheckBox
+#End Region ' DESIGNER Objects
 
     ''' <summary>
     ''' This starts as an empty string rather than Nothing, so string operations on it need no

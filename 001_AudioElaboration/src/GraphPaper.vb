@@ -198,7 +198,7 @@ Public Class GraphPaper
             .SmoothingMode = Drawing2D.SmoothingMode.HighQuality
 
             'indici degli array di dati al tempo attuale e al precedente
-            Static index9 As Integer
+            Static LastIndex As Integer
             Dim LAIY_1, LAFY_1, LASY_1 As Single
             Dim LAIY_0, LAFY_0, LASY_0 As Single
 
@@ -290,8 +290,8 @@ Public Class GraphPaper
 
                 'vincolo: deve esserci una differenza minima di tempo per 
                 '         ridisegnare le curve nella stessa posizione
-                If index = index9 Then Continue For
-                index9 = index
+                If index = LastIndex Then Continue For
+                LastIndex = index
 
 
                 ' Skipping here leaves XpimageOld unchanged, so the next valid sample is joined
@@ -336,14 +336,14 @@ Public Class GraphPaper
             .FillRectangle(Brush_HilightBack, CSng((wpix - StandardSize.Width) / 2) + 4, 0, StandardSize.Width - 3, StandardSize.Height - 3)  'evidenziamo in giallo le scritte per renderle più leggibili
 
             .DrawString(tStr, Font_Text, Brush_HilightText, CSng((wpix - StandardSize.Width) / 2) + 8, -1)
-            Dim XX3 As Integer = wpix - 68
-            Dim YY3 As Integer = 4
+            Dim ReadoutX As Integer = wpix - 68
+            Dim ReadoutY As Integer = 4
 
-            .FillRectangle(Brush_HilightBack, XX3 - 2, YY3 - 2, 74, 45)
+            .FillRectangle(Brush_HilightBack, ReadoutX - 2, ReadoutY - 2, 74, 45)
 
-            .DrawString("LAi " & PlayTime1.LAI.ToString("0.0", GCI), Font_IFS, Brush_Trace1, XX3, YY3)
-            .DrawString("LAf " & PlayTime1.LAF.ToString("0.0", GCI), Font_IFS, Brush_Trace2, XX3, YY3 + 13)
-            .DrawString("LAs " & PlayTime1.LAS.ToString("0.0", GCI), Font_IFS, Brush_Trace3, XX3, YY3 + 26)
+            .DrawString("LAi " & PlayTime1.LAI.ToString("0.0", GCI), Font_IFS, Brush_Trace1, ReadoutX, ReadoutY)
+            .DrawString("LAf " & PlayTime1.LAF.ToString("0.0", GCI), Font_IFS, Brush_Trace2, ReadoutX, ReadoutY + 13)
+            .DrawString("LAs " & PlayTime1.LAS.ToString("0.0", GCI), Font_IFS, Brush_Trace3, ReadoutX, ReadoutY + 26)
 
             PB_TimeGraph.Invalidate()
 
@@ -442,11 +442,11 @@ Public Class GraphPaper
             Dim xbar As Single = 0
             Dim ybar As Single = 0
             ' wpix \ 80, clamped to 6..12. For example, 640 px gives 8. It sets both the font size
-            ' and the text centring in offestY.
+            ' and the text centring in offsetY.
             Dim thickness As Integer = wpix \ 80
             If thickness > 11 Then thickness = 12
             If thickness < 6 Then thickness = 6
-            Dim offestY As Integer = CInt(wpix / NumBands / 2) - thickness \ 2 - 1
+            Dim offsetY As Integer = CInt(wpix / NumBands / 2) - thickness \ 2 - 1
             Dim barFont As New Font("Lucida console", CSng(thickness), FontStyle.Bold)
 
             For band = 0 To NumBands - 1
@@ -476,29 +476,29 @@ Public Class GraphPaper
                 ' The frequency label is drawn at the bar foot only if it fits inside the bar
                 ' height.
                 If hpix - ybar > ruler.Width + 2 Then
-                    .DrawString(str, barFont, Brushes.White, CSng(-hpix) + 2, xbar + offestY)
+                    .DrawString(str, barFont, Brushes.White, CSng(-hpix) + 2, xbar + offsetY)
                 End If
 
-                .DrawString(grafico(band).ToString("0.0", GCI), barFont, Brushes.Black, CSng(-ybar + 2), xbar + offestY)
+                .DrawString(grafico(band).ToString("0.0", GCI), barFont, Brushes.Black, CSng(-ybar + 2), xbar + offsetY)
 
                 'se siamo nella banda immediatamente precedente a quella in test
                 str = ""
                 ' The band after the test band shows its level minus the test band's level.
                 If LoudnessTestBand >= 0 AndAlso band = LoudnessTestBand + 1 Then
-                    Dim dlc As Single = grafico(band) - grafico(band - 1)
-                    str = dlc.ToString("0.0", GCI)
+                    Dim Delta As Single = grafico(band) - grafico(band - 1)
+                    str = Delta.ToString("0.0", GCI)
                 End If
 
                 ' The band before the test band shows its level minus the test band's level.
                 If LoudnessTestBand < 31 AndAlso band = LoudnessTestBand - 1 Then
-                    Dim dlc As Single = grafico(band) - grafico(band + 1)
-                    str = dlc.ToString("0.0", GCI)
+                    Dim Delta As Single = grafico(band) - grafico(band + 1)
+                    str = Delta.ToString("0.0", GCI)
                 End If
 
                 If str <> "" Then
                     ruler = .MeasureString(str, barFont, 999)
                     ' Ends 8 px below the bar top, inside the bar.
-                    .DrawString(str, barFont, Brushes.Yellow, CSng(-ybar) - ruler.Width - 8, xbar + offestY)
+                    .DrawString(str, barFont, Brushes.Yellow, CSng(-ybar) - ruler.Width - 8, xbar + offsetY)
                 End If
 
                 .ResetTransform()

@@ -16,7 +16,7 @@ Friend Module Module_SaveLoad
 	'   LIMIT FORM SIZE AND POSITION, if out of the working area
 	' ============================================================================
 
-	Dim SB As Rectangle
+	Dim MaxScreenBounds As Rectangle
 	Friend Sub LimitFormPosition(ByVal f As Form)
 		' Maximized or minimized windows are skipped, because their bounds are not the ones the
 		' user sized.
@@ -28,7 +28,7 @@ Friend Module Module_SaveLoad
 		' The union of all working areas. For two 1920x1040 screens side by side it is
 		' 0,0,3840,1040.
 		For Each Sc As Screen In Screen.AllScreens
-			SB = Rectangle.Union(SB, Sc.WorkingArea)
+			MaxScreenBounds = Rectangle.Union(MaxScreenBounds, Sc.WorkingArea)
 		Next
 	End Sub
 	Private Sub EnsureFormVisible(ByVal frm As Form)
@@ -36,18 +36,18 @@ Friend Module Module_SaveLoad
 		With frm
 			' Size is clamped before position, because the Left limit below depends on the final
 			' Width.
-			.Width = Math.Min(.Width, SB.Width)
-			.Height = Math.Min(.Height, SB.Height)
+			.Width = Math.Min(.Width, MaxScreenBounds.Width)
+			.Height = Math.Min(.Height, MaxScreenBounds.Height)
 			.Width = Math.Max(.Width, 32)
 			.Height = Math.Max(.Height, 24)
 			' Keeps at least 50 px inside the right edge and 100 px above the bottom.
-			.Left = Math.Min(.Left, SB.Right - 50)
-			.Top = Math.Min(.Top, SB.Bottom - 100)
-			' At least 100 px stay visible on the left. With Width 800 and SB.Left 0, Left cannot
-			' go below -700.
-			.Left = Math.Max(.Left, SB.Left + 100 - .Width)
+			.Left = Math.Min(.Left, MaxScreenBounds.Right - 50)
+			.Top = Math.Min(.Top, MaxScreenBounds.Bottom - 100)
+			' At least 100 px stay visible on the left. With Width 800 and MaxScreenBounds.Left 0, Left
+			' cannot go below -700.
+			.Left = Math.Max(.Left, MaxScreenBounds.Left + 100 - .Width)
 			' The title bar may rise at most 10 px above the top, so it can still be grabbed.
-			.Top = Math.Max(.Top, SB.Top - 10)
+			.Top = Math.Max(.Top, MaxScreenBounds.Top - 10)
 		End With
 	End Sub
 	Friend Function GetFormRectangle(ByVal frm As Form) As Rectangle

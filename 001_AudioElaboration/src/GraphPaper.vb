@@ -112,7 +112,6 @@ Public Class GraphPaper
 
         Const scaleSX As Integer = 30
 
-        Dim LastTimeScalePos As Single
         Dim tNow As DateTime = Date.MinValue
         Dim tStr As String = ""        'stringa con il preciso istante mostrato
         Dim index As Integer
@@ -314,9 +313,9 @@ Public Class GraphPaper
 
                 If XpimageOld >= 0 Then
 
-                    .DrawLine(Pen_Trace1, CSng(XpimageOld), LAIY_1, Xpimage, LAIY_0)
-                    .DrawLine(Pen_Trace2, CSng(XpimageOld), LAFY_1, Xpimage, LAFY_0)
-                    .DrawLine(Pen_Trace3, CSng(XpimageOld), LASY_1, Xpimage, LASY_0)
+                    .DrawLine(Pen_Trace1, XpimageOld, LAIY_1, Xpimage, LAIY_0)
+                    .DrawLine(Pen_Trace2, XpimageOld, LAFY_1, Xpimage, LAFY_0)
+                    .DrawLine(Pen_Trace3, XpimageOld, LASY_1, Xpimage, LASY_0)
 
                 End If
 
@@ -333,9 +332,9 @@ Public Class GraphPaper
 
             Dim StandardSize As SizeF = .MeasureString(tStr, Font_Text)
 
-            .FillRectangle(Brush_HilightBack, CSng((wpix - StandardSize.Width) / 2) + 4, 0, StandardSize.Width - 3, StandardSize.Height - 3)  'evidenziamo in giallo le scritte per renderle più leggibili
+            .FillRectangle(Brush_HilightBack, (wpix - StandardSize.Width) / 2 + 4, 0, StandardSize.Width - 3, StandardSize.Height - 3)  'evidenziamo in giallo le scritte per renderle più leggibili
 
-            .DrawString(tStr, Font_Text, Brush_HilightText, CSng((wpix - StandardSize.Width) / 2) + 8, -1)
+            .DrawString(tStr, Font_Text, Brush_HilightText, (wpix - StandardSize.Width) / 2 + 8, -1)
             Dim ReadoutX As Integer = wpix - 68
             Dim ReadoutY As Integer = 4
 
@@ -447,15 +446,15 @@ Public Class GraphPaper
             If thickness > 11 Then thickness = 12
             If thickness < 6 Then thickness = 6
             Dim offsetY As Integer = CInt(wpix / NumBands / 2) - thickness \ 2 - 1
-            Dim barFont As New Font("Lucida console", CSng(thickness), FontStyle.Bold)
+            Dim barFont As New Font("Lucida console", thickness, FontStyle.Bold)
 
             For band = 0 To NumBands - 1
 
                 ' Unlike DecibelToY there are no borders here. Only the top is clamped, so values
                 ' below the scale give ybar > hpix.
-                ybar = CSng(grafico(band) - ScaleMin_dB) / (ScaleMax_dB - ScaleMin_dB)
+                ybar = (grafico(band) - ScaleMin_dB) / (ScaleMax_dB - ScaleMin_dB)
 
-                ybar = hpix - CSng(ybar * hpix)
+                ybar = hpix - ybar * hpix
 
                 If ybar < 0 Then ybar = 0
 
@@ -476,10 +475,10 @@ Public Class GraphPaper
                 ' The frequency label is drawn at the bar foot only if it fits inside the bar
                 ' height.
                 If hpix - ybar > ruler.Width + 2 Then
-                    .DrawString(str, barFont, Brushes.White, CSng(-hpix) + 2, xbar + offsetY)
+                    .DrawString(str, barFont, Brushes.White, -hpix + 2, xbar + offsetY)
                 End If
 
-                .DrawString(grafico(band).ToString("0.0", GCI), barFont, Brushes.Black, CSng(-ybar + 2), xbar + offsetY)
+                .DrawString(grafico(band).ToString("0.0", GCI), barFont, Brushes.Black, -ybar + 2, xbar + offsetY)
 
                 'se siamo nella banda immediatamente precedente a quella in test
                 str = ""
@@ -498,7 +497,7 @@ Public Class GraphPaper
                 If str <> "" Then
                     ruler = .MeasureString(str, barFont, 999)
                     ' Ends 8 px below the bar top, inside the bar.
-                    .DrawString(str, barFont, Brushes.Yellow, CSng(-ybar) - ruler.Width - 8, xbar + offsetY)
+                    .DrawString(str, barFont, Brushes.Yellow, -ybar - ruler.Width - 8, xbar + offsetY)
                 End If
 
                 .ResetTransform()
@@ -583,7 +582,7 @@ Public Class GraphPaper
 
         ' For example, barlength 20 and x = 45 give band 2. No range check is made here; values
         ' outside 0..28 only skip the loudness markers.
-        Dim value As Integer = CInt(Math.Floor(CSng(x / barlength)))
+        Dim value As Integer = CInt(Math.Floor(x / barlength))
 
         LoudnessSelectedBand = value 'cliccato con il mouse
         ' The frequency chart is redrawn through UpdateTimeGraph, which calls UpdateFrequencyGraph
@@ -611,7 +610,7 @@ Public Class GraphPaper
         Dim wpix As Integer = PB_FrequencyGraph.Image.Width - 1
         Dim barlength As Single = CSng(wpix / NumBands)
 
-        Dim value As Integer = CInt(Math.Floor(CSng(x / barlength)))
+        Dim value As Integer = CInt(Math.Floor(x / barlength))
 
         ' Redraws only when the pointer crosses into another band.
         If value <> LoudnessTestBand Then

@@ -264,8 +264,6 @@ Public Class GraphPaper
             Next
         End If
 
-        Dim YFreq(2000) As Single
-
         Dim u As Single = 0
         Dim PosBand As Single = 0
 
@@ -367,7 +365,6 @@ Public Class GraphPaper
                     ' same loudness at this band's frequency.
                     Dim x_Loud As Single = PressureLevelInterpolated(PhonsMilimetro, RoundFreq(Array_CentralBandFreq(i)))
 
-                    YFreq(i) = x_Loud
                     x0 = (x_Loud - ScaleMin_dB) / (ScaleMax_dB - ScaleMin_dB)
 
                     PosBand = c - (x0 * c)
@@ -542,13 +539,10 @@ Public Class GraphPaper
         ' DeltaSamples 0 puts the newest sample at the centre line and in the readouts.
         FirstIndex = DataArray1.GetNumEntries - 1 - DeltaSamples
 
-        MS = New DataArray.DataSample
         MS = DataArray1.GetElement(FirstIndex)
 
         If PB_FrequencyGraph.Visible Then
             Dim line As String = MS.Line
-            Dim dt As DateTime
-            DateTime.TryParseExact(Left(line, 12), "HH:mm:ss fff", Nothing, DateTimeStyles.None, dt)
             Dim DebugString As String = ""
             If DebugFrequencyGraph Then
                 DebugString &= " CentralSample.Time = " & MS.Time.ToString & vbCrLf
@@ -589,7 +583,6 @@ Public Class GraphPaper
         g.DrawLine(Pen_Scale1, BorderLeft + 2, BorderUp, BorderLeft + 2, hpix - BorderDown)
         g.DrawLine(Pen_Scale1, BorderLeft, hpix - BorderDown, wpix + 1, hpix - BorderDown)
 
-        Dim m As Integer = CInt(wpix / 2) - 1
         g.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
 
         Dim pre As Integer = -1

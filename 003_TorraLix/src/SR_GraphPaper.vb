@@ -52,7 +52,7 @@ Module GraphPaperModule
         ' TotalHours is used.
         If millisec >= 3600000 Then
             Dim t As System.TimeSpan = System.TimeSpan.FromMilliseconds(millisec)
-            Return Math.Floor(t.TotalHours).ToString & "h " & Math.Floor(CDec(t.Minutes)).ToString & "m " & t.Seconds.ToString & "s"
+            Return Math.Floor(t.TotalHours).ToString & "h " & t.Minutes.ToString & "m " & t.Seconds.ToString & "s"
         ElseIf millisec >= 60000 Then
             Dim t As System.TimeSpan = System.TimeSpan.FromMilliseconds(millisec)
             Return Math.Floor(t.TotalMinutes).ToString & "m " & t.Seconds.ToString & "s"

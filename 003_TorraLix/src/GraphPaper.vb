@@ -682,19 +682,19 @@ Public Class GraphPaper
 
             ' draw custom 
             If SEL_MaxSeconds > 0 Then
-                ' Flag 1 starts a selection, 2 marks a point and 3 ends it, shading back to the
-                ' last start.
-                If f = 1 Then
+                ' FirstSample starts a selection, MaxSample marks a point and LastSample ends it,
+                ' shading back to the last start.
+                If f = DataArray.SEL_Flags.FirstSample Then
                     g.DrawLine(Pen_Trace3, wspect, BorderUp, wspect, hpix - BorderDown)
                     XSel = wspect
                 End If
-                If f = 2 Then
+                If f = DataArray.SEL_Flags.MaxSample Then
                     g.DrawLine(Pen_Trace4, wspect, BorderUp, wspect, hpix - BorderDown)
                 End If
-                If f = 3 Then
+                If f = DataArray.SEL_Flags.LastSample Then
                     g.DrawLine(Pen_Trace3, wspect, BorderUp, wspect, hpix - BorderDown)
-                    ' If no flag 1 was met in view, XSel is still the first column, so the shading
-                    ' starts at the left edge.
+                    ' If no FirstSample was met in view, XSel is still the first column, so the
+                    ' shading starts at the left edge.
                     g.FillRectangle(SEL_Brush, XSel, 0, wspect - XSel, hpix - BorderDown)
                 End If
             End If

@@ -1,5 +1,4 @@
 Option Explicit On
-Imports System.Globalization
 
 Public Class GraphPaper
 
